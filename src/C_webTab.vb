@@ -301,6 +301,49 @@ Friend Class C_webTab
         Form1.TabControl1.TabPages.Add(Me.TabPlus)
     End Sub
 
+    ''' <summary>
+    ''' Takes the first free slot, builds its page before the "+" page and selects it. Returns the
+    ''' slot, or -1 when every slot is in use.
+    ''' </summary>
+    Friend Function tabPageAdd() As Integer
+        For i As Integer = 0 To Length() - 1
+            If Me.TabUse(i) = -1 Then
+                TabPageInit(i)
+                TabPartsInit(i)
+                If Form1.TabControl1.TabPages.Contains(Me.TabPlus) Then
+                    Form1.TabControl1.TabPages.Insert(Form1.TabControl1.TabPages.IndexOf(Me.TabPlus), Me.TabPage(i))
+                Else
+                    Form1.TabControl1.TabPages.Add(Me.TabPage(i))
+                    tabPlusAdd()
+                End If
+                Me.TabUse(i) = Form1.TabControl1.TabPages.IndexOf(Me.TabPage(i))
+                Form1.TabControl1.SelectedTab = Me.TabPage(i)
+                Return i
+            End If
+        Next
+        Return -1
+    End Function
+
+    ''' <summary>
+    ''' Frees the slot and disposes its page. The pages after it move down one index, and a real
+    ''' page stays selected: the one that was, or the page next to the closed one.
+    ''' </summary>
+    Friend Sub Minus(ByVal current As Integer, ByVal currentIndex As Integer)
+        Dim index As Integer = Me.TabUse(current)
+        If currentIndex = index Then
+            If index + 1 < Form1.TabControl1.TabCount - 1 Then currentIndex = index + 1 Else currentIndex = index - 1
+        End If
+        Form1.TabControl1.SelectedIndex = currentIndex
+        Form1.TabControl1.TabPages.Remove(Me.TabPage(current))
+        Me.TabPage(current).Dispose()
+        Me.TabUse(current) = -1
+        For i As Integer = 0 To Length() - 1
+            If Me.TabUse(i) > index Then Me.TabUse(i) -= 1
+        Next
+        If currentIndex > index Then currentIndex -= 1
+        Form1.TabControl1.SelectedIndex = currentIndex
+    End Sub
+
     Friend Function currentIndex() As Integer
 
         ' Gives -1 when the selected page belongs to no slot.

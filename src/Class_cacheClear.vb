@@ -58,6 +58,17 @@ Private Class UrlHistoryImpl
         <MethodImpl(MethodImplOptions.InternalCall)> _
         Private Sub AddUrlAndNotify(ByVal pocsUrl As String, ByVal pocsTitle As String, ByVal dwFlags As UInt32, ByVal fWriteHistory As Boolean, ByVal poctNotify As Object, ByVal punkISFolder As Object) Implements IUrlHistoryStg2.AddUrlAndNotify
         End Sub
+        'IUrlHistoryStg
+        <MethodImpl(MethodImplOptions.InternalCall)> Private Sub AddUrl(ByVal pocsUrl As String, ByVal pocsTitle As String, ByVal dwFlags As UInt32) Implements IUrlHistoryStg.AddUrl
+        End Sub
+        <MethodImpl(MethodImplOptions.InternalCall)> Private Sub DeleteUrl(ByVal pocsUrl As String, ByVal dwFlags As UInt32) Implements IUrlHistoryStg.DeleteUrl
+        End Sub
+        <MethodImpl(MethodImplOptions.InternalCall)> Private Sub QueryUrl(ByVal pocsUrl As String, ByVal dwFlags As UInt32, ByRef lpSTATURL As STATURL) Implements IUrlHistoryStg.QueryUrl
+        End Sub
+        <MethodImpl(MethodImplOptions.InternalCall)> Private Sub BindToObject(ByVal pocsUrl As String, ByRef riid As Guid, ByRef ppvOut As Object) Implements IUrlHistoryStg.BindToObject
+        End Sub
+        <MethodImpl(MethodImplOptions.InternalCall)> Private Function EnumUrls() As IEnumSTATURL Implements IUrlHistoryStg.EnumUrls
+        End Function
     End Class
 
     ''' <summary>

@@ -208,6 +208,9 @@ Partial Public Class TextLabel
     form01.Width = label01.Width
     form01.Show()
   End Sub
+  Private Sub label01_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles label01.MouseDown
+    If (e.Button And MouseButtons.Left) = MouseButtons.Left Then mousePoint = New Point(e.X, e.Y)
+  End Sub
   Private Sub label01_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles label01.MouseMove
     If (e.Button And MouseButtons.Left) = MouseButtons.Left Then
       X = X + (e.X - mousePoint.X)

@@ -1,0 +1,42 @@
+#!/bin/sh
+# cytology2 under Mono and Xvfb.
+#   ./run.sh test          installs what is missing, builds, runs the tests
+#   ./run.sh start [URL]   builds and starts the program, with an optional start URL
+set -e
+cd "$(dirname "$0")"
+top=$(pwd)
+
+need="mono-complete xvfb xauth xdotool gcc python3-aiosmtpd python3-pyftpdlib"
+missing=$(for p in $need; do dpkg -s $p >/dev/null 2>&1 || echo $p; done)
+if [ -n "$missing" ]; then
+    apt-get update -q && DEBIAN_FRONTEND=noninteractive apt-get install -y -q $missing
+fi
+
+dotnet build -nologo -v q tests/Tests.vbproj
+packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
+export CYTOLOGY2_VBC="$packages/microsoft.net.compilers.toolset/4.14.0/tasks/net472/vbc.exe"
+for dir in src/bin/Debug/net48 tests/bin/Debug/net48; do
+    gcc -shared -fPIC -O2 -o $dir/liburlmon.so stubs/urlmon.c
+done
+
+export MONO_IOMAP=all PATH="$top/stubs:$PATH"
+case "$1" in
+test)
+    export HOME=$(mktemp -d)
+    cd tests/bin/Debug/net48
+    xvfb-run -a -s "-screen 0 1280x1024x24" \
+        mono "$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe" Tests.dll -parallel none -noshadow
+    ;;
+start)
+    shift
+    if [ -n "$DISPLAY" ]; then
+        exec mono src/bin/Debug/net48/cytology2.exe "$@"
+    else
+        exec xvfb-run -a -s "-screen 0 1280x1024x24" mono src/bin/Debug/net48/cytology2.exe "$@"
+    fi
+    ;;
+*)
+    echo "usage: $0 test | start [URL]" >&2
+    exit 2
+    ;;
+esac

@@ -1,0 +1,109 @@
+Imports System.Threading
+
+''' <summary>
+''' Starts the program as its exe does, on a UI thread of its own, and runs test code on that
+''' thread, where the program's Form1 default instance lives.
+''' </summary>
+Public Module App
+    Private e_thread As Thread
+    Private e_main As Form1
+
+    ''' <summary>
+    ''' The running program's main window; touch it only inside UI.
+    ''' </summary>
+    Public ReadOnly Property Main() As Form1
+        Get
+            If e_main Is Nothing OrElse e_main.IsDisposed Then Start()
+            Return e_main
+        End Get
+    End Property
+
+    Public Sub Start(ParamArray args As String())
+        e_main = Nothing
+        e_thread = New Thread(Sub() cytology2.My.MyApplication.Main(args))
+        e_thread.SetApartmentState(ApartmentState.STA)
+        e_thread.IsBackground = True
+        e_thread.Start()
+        WaitUntil(Function() FindForm(Of Form1)() IsNot Nothing AndAlso FindForm(Of Form1)().Visible, 60000)
+        e_main = FindForm(Of Form1)()
+        WaitUntil(Function() Application.OpenForms.OfType(Of SplashScreen1)().Count = 0, 30000)
+    End Sub
+
+    ''' <summary>
+    ''' Closes the main window as the user does and waits for the program to end.
+    ''' </summary>
+    Public Sub [Stop]()
+        If e_main Is Nothing Then Return
+        e_main.BeginInvoke(New Action(AddressOf e_main.Close))
+        e_thread.Join(30000)
+        e_main = Nothing
+    End Sub
+
+    Public Sub UI(ByVal a As Action)
+        Main.Invoke(a)
+    End Sub
+
+    Public Function UI(Of T)(ByVal f As Func(Of T)) As T
+        Return CType(Main.Invoke(f), T)
+    End Function
+
+    ''' <summary>
+    ''' Starts an action that opens a modal window, without waiting for it to end.
+    ''' </summary>
+    Public Sub UIBegin(ByVal a As Action)
+        Main.BeginInvoke(a)
+    End Sub
+
+    Public Function FindForm(Of T As Form)() As T
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If TypeOf f Is T AndAlso Not f.IsDisposed Then Return CType(f, T)
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Waits for a MessageBox, answers it with result and returns its text.
+    ''' </summary>
+    Public Function AnswerMessage(Optional ByVal result As DialogResult = DialogResult.OK, Optional ByVal timeout As Integer = 20000) As String
+        Dim box As Form = Nothing
+        WaitUntil(Function()
+                      box = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible)
+                      Return box IsNot Nothing
+                  End Function, timeout)
+        Dim text As String = Nothing
+        box.Invoke(Sub()
+                       text = CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
+                       box.DialogResult = result
+                   End Sub)
+        WaitUntil(Function() Not box.Visible OrElse box.IsDisposed, timeout)
+        Return text
+    End Function
+
+    Public Sub WaitUntil(ByVal condition As Func(Of Boolean), Optional ByVal timeout As Integer = 20000)
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        While Not condition()
+            If sw.ElapsedMilliseconds > timeout Then Throw New TimeoutException("condition not met in " & timeout & " ms")
+            Thread.Sleep(50)
+        End While
+    End Sub
+
+    ''' <summary>
+    ''' Waits on the UI thread's terms: the condition is read there.
+    ''' </summary>
+    Public Sub WaitUI(ByVal condition As Func(Of Boolean), Optional ByVal timeout As Integer = 20000)
+        WaitUntil(Function() UI(condition), timeout)
+    End Sub
+
+    Public ReadOnly Property DocDirectory() As String
+        Get
+            Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "lorlatra", "cytology2")
+        End Get
+    End Property
+End Module
+
+''' <summary>
+''' Every test runs against the one program; xunit runs them one at a time.
+''' </summary>
+<CollectionDefinition("App")>
+Public Class AppCollection
+End Class
