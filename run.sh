@@ -13,13 +13,15 @@ if [ -n "$missing" ]; then
 fi
 
 dotnet build -nologo -v q tests/Tests.vbproj
+dotnet build -nologo -v q stubs/mono-webkit/mono-webkit.vbproj
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 export CYTOLOGY2_VBC="$packages/microsoft.net.compilers.toolset/4.14.0/tasks/net472/vbc.exe"
 for dir in src/bin/Debug/net48 tests/bin/Debug/net48; do
     gcc -shared -fPIC -O2 -o $dir/liburlmon.so stubs/urlmon.c
+    cp stubs/mono-webkit/bin/Debug/net48/mono-webkit*.dll $dir/
 done
 
-export MONO_IOMAP=all PATH="$top/stubs:$PATH"
+export MONO_IOMAP=all MONO_BROWSER_ENGINE=webkit PATH="$top/stubs:$PATH"
 case "$1" in
 test)
     export HOME=$(mktemp -d)

@@ -31,6 +31,17 @@ Public Class ExWebBrowser
         End Set
     End Property
 
+    ''' <summary>
+    ''' The current document's title, read through Document, which Mono's WebBrowser makes only when
+    ''' it is first asked for.
+    ''' </summary>
+    Public Shadows ReadOnly Property DocumentTitle() As String
+        Get
+            If Me.Document Is Nothing Then Return ""
+            Return Me.Document.Title
+        End Get
+    End Property
+
     Protected Overrides Sub CreateSink()
         MyBase.CreateSink()
         e_sink = New ExWebBrowserEventSink(Me)

@@ -107,3 +107,18 @@ End Module
 <CollectionDefinition("App")>
 Public Class AppCollection
 End Class
+
+''' <summary>
+''' Gives a control the window messages that typing gives it.
+''' </summary>
+Public Module Keyboard
+    Private Sub post(ByVal c As Control, ByVal msg As Integer, ByVal wParam As Integer)
+        Dim m As Message = Message.Create(c.Handle, msg, New IntPtr(wParam), IntPtr.Zero)
+        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, New Object() {m})
+    End Sub
+
+    Public Sub PressEnter(ByVal c As Control)
+        post(c, &H100, Keys.Enter)
+        post(c, &H101, Keys.Enter)
+    End Sub
+End Module
