@@ -14,12 +14,22 @@ fi
 
 dotnet build -nologo -v q tests/Tests.vbproj
 dotnet build -nologo -v q stubs/mono-webkit/mono-webkit.vbproj
+dotnet build -nologo -v q stubs/update-server/update-server.vbproj
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 export CYTOLOGY2_VBC="$packages/microsoft.net.compilers.toolset/4.14.0/tasks/net472/vbc.exe"
 for dir in src/bin/Debug/net48 tests/bin/Debug/net48; do
     gcc -shared -fPIC -O2 -o $dir/liburlmon.so stubs/urlmon.c
-    cp stubs/mono-webkit/bin/Debug/net48/mono-webkit*.dll $dir/
+    cp stubs/mono-webkit/bin/Debug/net48/mono-webkit*.dll stubs/vck.exe $dir/
 done
+
+# the update server's stand-in, reached as the HTTP proxy; loopback addresses go direct
+state=$(mktemp -d)
+echo 2.0.0.0 > $state/latest
+mono stubs/update-server/bin/Debug/net48/update-server.exe $state/port $state/latest &
+server=$!
+trap 'kill $server 2>/dev/null' EXIT
+while [ ! -s $state/port ]; do sleep 0.1; done
+export http_proxy=http://127.0.0.1:$(cat $state/port) no_proxy=127.0.0.1,localhost CYTOLOGY2_LATEST=$state/latest
 
 export MONO_IOMAP=all MONO_BROWSER_ENGINE=webkit PATH="$top/stubs:$PATH"
 case "$1" in
@@ -31,10 +41,11 @@ test)
     ;;
 start)
     shift
+    cd src/bin/Debug/net48
     if [ -n "$DISPLAY" ]; then
-        exec mono src/bin/Debug/net48/cytology2.exe "$@"
+        mono cytology2.exe "$@"
     else
-        exec xvfb-run -a -s "-screen 0 1280x1024x24" mono src/bin/Debug/net48/cytology2.exe "$@"
+        xvfb-run -a -s "-screen 0 1280x1024x24" mono cytology2.exe "$@"
     fi
     ;;
 *)

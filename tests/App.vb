@@ -96,6 +96,7 @@ Public Module App
 
     Public ReadOnly Property DocDirectory() As String
         Get
+            If Main Is Nothing Then Return Nothing
             Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "lorlatra", "cytology2")
         End Get
     End Property
@@ -106,6 +107,18 @@ End Module
 ''' </summary>
 <CollectionDefinition("App")>
 Public Class AppCollection
+    Implements ICollectionFixture(Of AppFixture)
+End Class
+
+''' <summary>
+''' Closes the program after the last test, so the runner ends with no window open.
+''' </summary>
+Public Class AppFixture
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        App.Stop()
+    End Sub
 End Class
 
 ''' <summary>
