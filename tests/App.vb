@@ -135,3 +135,23 @@ Public Module Keyboard
         post(c, &H101, Keys.Enter)
     End Sub
 End Module
+
+''' <summary>
+''' Raises a control's event as the user's action does, through its protected On... method.
+''' </summary>
+Public Module Events
+    Public Sub Fire(ByVal target As Object, ByVal onMethod As String, ByVal e As EventArgs)
+        target.GetType().GetMethod(onMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public, Nothing, New Type() {e.GetType()}, Nothing).Invoke(target, New Object() {e})
+    End Sub
+
+    Public Sub ClickOn(ByVal c As Control)
+        Fire(c, "OnClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Clicks the button cell of a grid.
+    ''' </summary>
+    Public Sub ClickCell(ByVal grid As DataGridView, ByVal column As String, ByVal row As Integer)
+        Fire(grid, "OnCellContentClick", New DataGridViewCellEventArgs(grid.Columns(column).Index, row))
+    End Sub
+End Module
