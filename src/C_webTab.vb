@@ -318,6 +318,10 @@ Friend Class C_webTab
                 End If
                 Me.TabUse(i) = Form1.TabControl1.TabPages.IndexOf(Me.TabPage(i))
                 Form1.TabControl1.SelectedTab = Me.TabPage(i)
+                ' When "+" was chosen, cancelling that choice can put the earlier page back after this
+                ' returns, so the new page is selected once more when the event is over.
+                Dim page As TabPage = Me.TabPage(i)
+                If Form1.IsHandleCreated Then Form1.BeginInvoke(New MethodInvoker(Sub() If Not page.IsDisposed Then Form1.TabControl1.SelectedTab = page))
                 Return i
             End If
         Next

@@ -92,22 +92,28 @@ Namespace Mono.WebKit
 
         ''' <summary>
         ''' Fetches url away from the UI thread, then raises LoadStarted, LoadCommited and LoadFinished
-        ''' for it on the thread that asked, after the caller has returned.
+        ''' for it on the UI thread, after the caller has returned.
         ''' </summary>
         Friend Sub Open(ByVal url As String)
             If Not url.Contains(":") Then url = "http://" & url
-            Dim context As SynchronizationContext = SynchronizationContext.Current
             Dim sb As New StringBuilder(1024)
             Dim length As Integer
             UrlMkGetSessionOption(&H10000001, sb, sb.Capacity, length, 0)
             Dim agent As String = sb.ToString()
-            Dim worker As New Thread(
-                Sub()
-                    Dim page As Document = Fetch(url, agent)
-                    If context Is Nothing Then Complete(page) Else context.Post(Sub(state) Complete(page), Nothing)
-                End Sub)
+            Dim page As Document = Nothing
+            Dim worker As New Thread(Sub() page = Fetch(url, agent))
             worker.IsBackground = True
             worker.Start()
+            ' A timer ticks on the thread that made it, the UI thread of this browser.
+            Dim poll As New Windows.Forms.Timer()
+            poll.Interval = 10
+            AddHandler poll.Tick,
+                Sub()
+                    If worker.IsAlive Then Return
+                    poll.Dispose()
+                    Complete(page)
+                End Sub
+            poll.Start()
         End Sub
 
         Private Shared Function Fetch(ByVal url As String, ByVal agent As String) As Document

@@ -17,9 +17,9 @@ Module UpdateServer
                 Dim requestLine As String = reader.ReadLine()
                 While reader.ReadLine() <> ""
                 End While
-                Dim body As String = Answer(requestLine.Split(" "c)(1), args(1))
+                Dim body As String = If(Answer(requestLine.Split(" "c)(1), args(1)), "")
                 Dim data As Byte() = Text.Encoding.UTF8.GetBytes(body)
-                Dim head As String = If(body Is Nothing, "HTTP/1.0 404 Not Found", "HTTP/1.0 200 OK") & vbCrLf &
+                Dim head As String = If(body = "", "HTTP/1.0 404 Not Found", "HTTP/1.0 200 OK") & vbCrLf &
                     "Content-Type: text/plain; charset=utf-8" & vbCrLf & "Content-Length: " & data.Length & vbCrLf & vbCrLf
                 Dim headData As Byte() = Text.Encoding.ASCII.GetBytes(head)
                 stream.Write(headData, 0, headData.Length)
