@@ -97,10 +97,6 @@ Public Class Form1
         If Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length > 1 Then
             executedFlag = True
         End If
-        '起動時一時ファイルリンク解除
-        If executedFlag = False Then
-            FormConvert.unlinkTmpFilelog()
-        End If
         '**************
         'My.Settings
         '**************
@@ -109,6 +105,10 @@ Public Class Form1
         makeaddInDirectory()
         'tmpディレクトリ作成
         makeTmpDirectory()
+        '起動時一時ファイルリンク解除
+        If executedFlag = False Then
+            FormConvert.unlinkTmpFilelog()
+        End If
         'タブページの追加
         tabPageAdd()
         'URLリストの読み込み

@@ -102,7 +102,7 @@ Public Class TabBrowser
       Get
         Dim pdwBufferLengthOut As Integer
         'UserAgent文字列を格納するためのStringBuilder
-        Dim sb As New StringBuilder
+        Dim sb As New StringBuilder(512)
         ' The buffer holds up to 512 characters for the returned agent string.
         sb.Length = 512
         UrlMkGetSessionOption(URLMON_OPTION_USERAGENT, sb,
