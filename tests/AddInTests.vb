@@ -8,8 +8,7 @@ Public Class AddInTests
     Friend Shared Sub WriteAddIn(ByVal name As String, ByVal code As String)
         File.WriteAllText(Path.Combine(DocDirectory, "addin", name), code, Text.Encoding.GetEncoding("shift_jis"))
         UIBegin(Sub() Main.ToolStripMenuItemAddIn.PerformClick())
-        WaitUntil(Function() FindForm(Of FormAddIn)() IsNot Nothing AndAlso FindForm(Of FormAddIn)().Visible)
-        Dim list As FormAddIn = FindForm(Of FormAddIn)()
+        Dim list As FormAddIn = Shown(Of FormAddIn)()
         list.Invoke(Sub() list.ButtonExit.PerformClick())
         WaitUI(Function() Main.ToolStripMenuItemAddInSelect.DropDownItems.Cast(Of ToolStripItem).Any(Function(i) i.Text = name))
     End Sub

@@ -62,6 +62,17 @@ Public Module App
     End Function
 
     ''' <summary>
+    ''' Waits until a window of type T is shown and its Load has run.
+    ''' </summary>
+    Public Function Shown(Of T As Form)() As T
+        WaitUntil(Function() FindForm(Of T)() IsNot Nothing AndAlso FindForm(Of T)().Visible AndAlso FindForm(Of T)().IsHandleCreated)
+        Dim f As T = FindForm(Of T)()
+        f.Invoke(New Action(Sub()
+                            End Sub))
+        Return f
+    End Function
+
+    ''' <summary>
     ''' Waits for a MessageBox, answers it with result and returns its text.
     ''' </summary>
     Public Function AnswerMessage(Optional ByVal result As DialogResult = DialogResult.OK, Optional ByVal timeout As Integer = 20000) As String
@@ -153,5 +164,27 @@ Public Module Events
     ''' </summary>
     Public Sub ClickCell(ByVal grid As DataGridView, ByVal column As String, ByVal row As Integer)
         Fire(grid, "OnCellContentClick", New DataGridViewCellEventArgs(grid.Columns(column).Index, row))
+    End Sub
+End Module
+
+''' <summary>
+''' Answers Mono's open and save dialogs as the user does: the file name typed, then Open or Save.
+''' </summary>
+Public Module FileDialogs
+    Private Function controlsOf(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) (New Control() {x}).Concat(controlsOf(x)))
+    End Function
+
+    Public Sub AnswerFileDialog(ByVal file As String)
+        Dim dialog As Form = Nothing
+        WaitUntil(Function()
+                      dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "DialogForm" AndAlso f.Visible)
+                      Return dialog IsNot Nothing
+                  End Function)
+        dialog.Invoke(Sub()
+                          Dim all As Control() = controlsOf(dialog).ToArray()
+                          all.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = file
+                          all.OfType(Of Button).First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+                      End Sub)
     End Sub
 End Module

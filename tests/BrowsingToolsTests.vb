@@ -6,8 +6,7 @@ Public Class BrowsingToolsTests
         Dim url As String = BrowsingTests.Page("list.html", "List")
         Dim withAmp As String = url & "?a=1&b=2"
         UIBegin(Sub() Main.ToolStripMenuItemURL.PerformClick())
-        WaitUntil(Function() FindForm(Of FormUrl)() IsNot Nothing AndAlso FindForm(Of FormUrl)().Visible)
-        Dim dialog As FormUrl = FindForm(Of FormUrl)()
+        Dim dialog As FormUrl = Shown(Of FormUrl)()
         dialog.Invoke(Sub()
                           dialog.TextBoxUrl.Text = "  " & withAmp & "  " & vbCrLf & vbCrLf & vbTab & "http://example.invalid/" & vbCrLf
                           dialog.ButtonOk.PerformClick()
@@ -26,8 +25,7 @@ Public Class BrowsingToolsTests
     Public Sub ChosenUserAgentIsSentAndAnEmptyChoiceRestoresTheDefault()
         Using server As New Loopback()
             UIBegin(Sub() Main.ToolStripMenuItemUserAgent.PerformClick())
-            WaitUntil(Function() FindForm(Of FormUserAgent)() IsNot Nothing AndAlso FindForm(Of FormUserAgent)().Visible)
-            Dim dialog As FormUserAgent = FindForm(Of FormUserAgent)()
+            Dim dialog As FormUserAgent = Shown(Of FormUserAgent)()
             Dim first As String = Nothing, second As String = Nothing
             dialog.Invoke(Sub()
                               first = CStr(dialog.DataGridView1(1, 0).Value)
