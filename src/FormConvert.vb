@@ -29,7 +29,7 @@ Class FormConvert
                     System.IO.File.Copy(filePath, tmpFilePath)
                     ' Bitmap keeps its source file open while the image lives, so loading a copy
                     ' leaves the chosen file free.
-                    PictureBoxBmp.Image = New Bitmap(tmpFilePath)
+                    PictureBoxBmp.Image = New Bitmap(tmpFilePath.Replace("\", IO.Path.DirectorySeparatorChar))
                 Catch ex As Exception
                     MessageBox.Show(Me, filePath & " が開けませんでした" & vbCrLf & _
                                     ex.Message, "サイトロジー2", _
