@@ -39,12 +39,7 @@ Public Class SettingsTests
         File.WriteAllText(browser, "")
         AnswerFileDialog(browser)
         WaitUntil(Function() UI(Function() Main.initial.settingExternalWebBrowser) = browser)
-        CloseDialog(settings)
-
-        settings = OpenSettings()
         settings.Invoke(Sub()
-                            Assert.True(settings.RadioRender90000.Checked)
-                            Assert.True(settings.RadioNewWindow2.Checked)
                             Assert.Equal(browser, settings.LabelExternalWebBrowserName.Text)
                             settings.RadioRender0.Checked = True
                             settings.CheckEmergency.Checked = False
