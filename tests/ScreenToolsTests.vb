@@ -2,28 +2,19 @@
 Public Class ScreenToolsTests
 
     ''' <summary>
-    ''' Puts the main window where no tool window covers it, with a snippet that types url, the
-    ''' reference point top-left of the browser and an offset that lands on the URL box.
+    ''' Puts the main window where it lies wholly on the screen.
     ''' </summary>
-    Private Shared Sub PrepareSnippet(ByVal url As String)
+    Private Shared Sub PlaceMainWindow()
         UI(Sub()
                Main.WindowState = FormWindowState.Normal
                Main.Location = New Point(420, 380)
                Main.Size = New Size(800, 500)
-               Main.initial.e_strPanelName = New String() {"page"}
-               Main.initial.e_strPanelStr = New String() {url}
-               Main.initial.strPanelReference = 0
-               Main.initial.strPanelOffsetX = 200
-               Main.initial.strPanelOffsetY = -14
-               Main.initial.strPanelAddEnter = True
-               Main.webTab.TextUrl(Main.webTab.currentIndex()).Text = ""
            End Sub)
-        Application.DoEvents()
     End Sub
 
     <Fact>
     Public Sub CaptureToolbarShowsTheGuideCapturesAndSaves()
-        PrepareSnippet("")
+        PlaceMainWindow()
         UI(Sub() Cursor.Position = Main.PointToScreen(New Point(400, 250)))
         UI(Sub() Main.ToolStripMenuItemCaptureTB.PerformClick())
         UI(Sub() Main.ToolStripMenuItemCaptureTB.PerformClick())
