@@ -32,25 +32,27 @@ while [ ! -s $state/port ]; do sleep 0.1; done
 export http_proxy=http://127.0.0.1:$(cat $state/port) no_proxy=127.0.0.1,localhost CYTOLOGY2_LATEST=$state/latest
 
 export MONO_IOMAP=all MONO_BROWSER_ENGINE=webkit PATH="$top/stubs:$PATH"
+
+# a real SMTP server (mail kept in a maildir) and FTP server (user/pass) on free loopback ports
+port() { /usr/bin/python3 -c 'import socket; s=socket.socket(); s.bind(("127.0.0.1", 0)); print(s.getsockname()[1])'; }
+export CYTOLOGY2_SMTP=127.0.0.1:$(port) CYTOLOGY2_MAILDIR=$state/mail CYTOLOGY2_FTP=127.0.0.1:$(port) CYTOLOGY2_FTPDIR=$state/ftp
+mkdir -p $CYTOLOGY2_FTPDIR
+/usr/bin/python3 -m aiosmtpd -n -l $CYTOLOGY2_SMTP -c aiosmtpd.handlers.Mailbox $CYTOLOGY2_MAILDIR &
+smtp=$!
+/usr/bin/python3 -m pyftpdlib -i 127.0.0.1 -p ${CYTOLOGY2_FTP#*:} -w -d $CYTOLOGY2_FTPDIR -u user -P pass >/dev/null 2>&1 &
+ftp=$!
+trap 'kill $server $smtp $ftp 2>/dev/null' EXIT
+sleep 1
 case "$1" in
 test)
     export HOME=$(mktemp -d)
-    # a real SMTP server (mail kept in a maildir) and FTP server (user/pass) on free loopback ports
-    port() { /usr/bin/python3 -c 'import socket; s=socket.socket(); s.bind(("127.0.0.1", 0)); print(s.getsockname()[1])'; }
-    export CYTOLOGY2_SMTP=127.0.0.1:$(port) CYTOLOGY2_MAILDIR=$state/mail CYTOLOGY2_FTP=127.0.0.1:$(port) CYTOLOGY2_FTPDIR=$state/ftp
-    mkdir -p $CYTOLOGY2_FTPDIR
-    /usr/bin/python3 -m aiosmtpd -n -l $CYTOLOGY2_SMTP -c aiosmtpd.handlers.Mailbox $CYTOLOGY2_MAILDIR &
-    smtp=$!
-    /usr/bin/python3 -m pyftpdlib -i 127.0.0.1 -p ${CYTOLOGY2_FTP#*:} -w -d $CYTOLOGY2_FTPDIR -u user -P pass >/dev/null 2>&1 &
-    ftp=$!
-    trap 'kill $server $smtp $ftp 2>/dev/null' EXIT
-    sleep 1
     cd tests/bin/Debug/net48
     xvfb-run -a -s "-screen 0 1280x1024x24" \
         mono "$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe" Tests.dll -parallel none -noshadow
     ;;
 start)
     shift
+    echo "SMTP server $CYTOLOGY2_SMTP (mail kept in $CYTOLOGY2_MAILDIR), FTP server $CYTOLOGY2_FTP (user/pass, files in $CYTOLOGY2_FTPDIR)"
     cd src/bin/Debug/net48
     if [ -n "$DISPLAY" ]; then
         mono cytology2.exe "$@"

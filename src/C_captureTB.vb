@@ -214,7 +214,7 @@ Public Class C_captureTB
     ''' area. They meet the white form's outer bounds, and a shade hides when the white form crosses
     ''' its client edge.
     ''' </summary>
-    Private Sub formWhite_Resize()
+    Private Sub formWhite_Resize(Optional sender As Object = Nothing, Optional e As EventArgs = Nothing)
         ' 各フォームの大きさを変える(ちらつき防止のためにlayoutを変える)
         For i As Integer = 0 To 3
             formBlack(i).SuspendLayout()

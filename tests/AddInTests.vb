@@ -71,6 +71,21 @@ Public Class AddInTests
                "End Class" & vbCrLf
     End Function
 
+    ''' <summary>
+    ''' An add-in whose Start and Stop append their names to the log file and return.
+    ''' </summary>
+    Friend Shared Function QuickAddIn(ByVal log As String) As String
+        Return "Public Class AddIn" & vbCrLf &
+               "    Dim f As Object = Activator.CreateInstance(Std.Type___StdFunc)" & vbCrLf &
+               "    Public Sub AddIn_Start()" & vbCrLf &
+               "        f.FileAppend(""" & log & """, ""start;"")" & vbCrLf &
+               "    End Sub" & vbCrLf &
+               "    Public Sub AddIn_Stop()" & vbCrLf &
+               "        f.FileAppend(""" & log & """, ""stop;"")" & vbCrLf &
+               "    End Sub" & vbCrLf &
+               "End Class" & vbCrLf
+    End Function
+
     Friend Shared Function ReadLog(ByVal log As String) As String
         Return If(File.Exists(log), File.ReadAllText(log), "")
     End Function

@@ -9,6 +9,11 @@ Public Module App
     Private e_main As Form1
 
     ''' <summary>
+    ''' The version line that the splash screen showed at the last start.
+    ''' </summary>
+    Public SplashVersion As String
+
+    ''' <summary>
     ''' The running program's main window; touch it only inside UI.
     ''' </summary>
     Public ReadOnly Property Main() As Form1
@@ -20,21 +25,30 @@ Public Module App
 
     Public Sub Start(ParamArray args As String())
         e_main = Nothing
+        ' A program closed just before may still be ending on its own thread, with its window.
+        Dim before As Form() = Application.OpenForms.Cast(Of Form).ToArray()
         e_thread = New Thread(Sub() cytology2.My.MyApplication.Main(args))
         e_thread.SetApartmentState(ApartmentState.STA)
         e_thread.IsBackground = True
         e_thread.Start()
-        WaitUntil(Function() FindForm(Of Form1)() IsNot Nothing AndAlso FindForm(Of Form1)().Visible, 60000)
-        e_main = FindForm(Of Form1)()
-        WaitUntil(Function() Application.OpenForms.OfType(Of SplashScreen1)().Count = 0, 30000)
+        WaitUntil(Function()
+                      e_main = Application.OpenForms.Cast(Of Form).ToArray().OfType(Of Form1).FirstOrDefault(Function(f) f.Visible AndAlso Not before.Contains(f))
+                      Return e_main IsNot Nothing
+                  End Function, 60000)
+        WaitUntil(Function()
+                      Dim splash As SplashScreen1 = FindForm(Of SplashScreen1)()
+                      If splash Is Nothing Then Return True
+                      If splash.IsHandleCreated Then SplashVersion = CStr(splash.Invoke(Function() splash.LabelVersion.Text))
+                      Return False
+                  End Function, 30000)
     End Sub
 
     ''' <summary>
-    ''' Closes the main window as the user does and waits for the program to end.
+    ''' Closes the main window through 終了 as the user does and waits for the program to end.
     ''' </summary>
     Public Sub [Stop]()
         If e_main Is Nothing Then Return
-        e_main.BeginInvoke(New Action(AddressOf e_main.Close))
+        e_main.BeginInvoke(New Action(AddressOf e_main.ToolStripMenuItemExit.PerformClick))
         e_thread.Join(30000)
         e_main = Nothing
     End Sub

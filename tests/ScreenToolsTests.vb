@@ -12,6 +12,76 @@ Public Class ScreenToolsTests
            End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Places the main window, empties the current URL box and hides the program's other windows
+    ''' that lie over the main window, so that the point an offset names falls on the URL box.
+    ''' </summary>
+    Private Shared Sub UncoverUrlBox(ByVal keep As Form)
+        PlaceMainWindow()
+        UI(Sub()
+               Main.webTab.TextUrl(Main.webTab.currentIndex()).Text = ""
+               For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x IsNot Main AndAlso x IsNot keep AndAlso x.Bounds.IntersectsWith(Main.Bounds)).ToArray()
+                   f.Hide()
+               Next
+           End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StringPanelWindowTypesTheSnippetIntoTheUrlBoxAndEnterLoadsIt()
+        Dim url As String = BrowsingTests.Page("snippet.html", "Snippet")
+        UI(Sub() Main.ToolStripMenuItemStrPanel.PerformClick())
+        Dim panel As FormStrPanel = Shown(Of FormStrPanel)()
+        UncoverUrlBox(panel)
+        Dim tab As Integer = BrowsingTests.Current
+        UI(Sub()
+               panel.Bounds = New Rectangle(0, 0, 400, 300)
+               panel.TabControl1.SelectedIndex = 1
+               panel.DataGridView1.Rows.Clear()
+               panel.DataGridView1.Rows.Add(Nothing, url)
+               panel.DataGridView1.Rows.Add("first", "x")
+               ClickCell(panel.DataGridView1, "↑", 1)
+               panel.TabControl1.SelectedIndex = 2
+               panel.RadioTL.Checked = True
+               panel.TextOffsetX.Text = "200"
+               panel.TextOffsetY.Text = "-14"
+               panel.CheckAddEnter.Checked = True
+               panel.TabControl1.SelectedIndex = 0
+           End Sub)
+        Dim buttons As Button() = UI(Function() panel.FlowLayoutPanel1.Controls.OfType(Of Button).ToArray())
+        Assert.Equal({"first", url, ""}, UI(Function() buttons.Select(Function(b) b.Text).ToArray()))
+        UI(Sub() buttons(1).PerformClick())
+        BrowsingTests.Completed(tab, url)
+        UI(Sub() panel.Close())
+        Assert.Equal(200, UI(Function() Main.initial.strPanelOffsetX))
+        Assert.Equal({"first", url}, UI(Function() Main.initial.e_strPanelName))
+    End Sub
+
+    <Fact>
+    Public Sub StringPanelToolbarTypesTheSnippetAndClosesAfterAsking()
+        UncoverUrlBox(Nothing)
+        UI(Sub()
+               Main.initial.e_strPanelName = New String() {"word"}
+               Main.initial.e_strPanelStr = New String() {"typed text"}
+               Main.initial.strPanelReference = 0
+               Main.initial.strPanelOffsetX = 200
+               Main.initial.strPanelOffsetY = -14
+               Main.initial.strPanelAddEnter = False
+               Main.ToolStripMenuItemStrPanelTB.PerformClick()
+           End Sub)
+        Dim bar As ToolStrip = UI(Function() Main.ToolStripContainer1.TopToolStripPanel.Controls.OfType(Of ToolStrip).Last(Function(t) t.Items.Count = 2 AndAlso t.Items(1).Text = "×"))
+        Dim items As ToolStripItemCollection = UI(Function() CType(bar.Items(0), ToolStripDropDownButton).DropDown.Items)
+        Assert.False(UI(Function() CType(CType(items(1), ToolStripControlHost).Control, CheckBox).Checked))
+        UI(Sub() items(2).PerformClick())
+        Assert.Equal("typed text", UI(Function() Main.webTab.TextUrl(Main.webTab.currentIndex()).Text))
+
+        UIBegin(Sub() bar.Items(1).PerformClick())
+        Assert.Equal("文字送信メニューを閉じますか?", AnswerMessage(DialogResult.No))
+        Assert.False(UI(Function() bar.IsDisposed))
+        UIBegin(Sub() bar.Items(1).PerformClick())
+        AnswerMessage(DialogResult.Yes)
+        WaitUI(Function() bar.IsDisposed)
+    End Sub
+
     <Fact>
     Public Sub CaptureToolbarShowsTheGuideCapturesAndSaves()
         PlaceMainWindow()
@@ -48,6 +118,12 @@ Public Class ScreenToolsTests
 
         UI(Sub() strip.Items(1).PerformClick())
         Assert.False(UI(Function() guide.Visible))
+        UI(Sub() strip.Items(0).PerformClick())
+        UIBegin(Sub() strip.Items(6).PerformClick())
+        Assert.Equal("ブラウザ内キャプチャメニューを閉じますか?", AnswerMessage(DialogResult.Yes))
+        WaitUI(Function() strip.IsDisposed AndAlso guide.IsDisposed)
+        PlaceMainWindow()
+        UI(Sub() Main.Left += 10)
     End Sub
 
     <Fact>
