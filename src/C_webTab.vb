@@ -309,13 +309,14 @@ Friend Class C_webTab
         For i As Integer = 0 To Length() - 1
             If Me.TabUse(i) = -1 Then
                 TabPageInit(i)
-                TabPartsInit(i)
                 If Form1.TabControl1.TabPages.Contains(Me.TabPlus) Then
                     Form1.TabControl1.TabPages.Insert(Form1.TabControl1.TabPages.IndexOf(Me.TabPlus), Me.TabPage(i))
                 Else
                     Form1.TabControl1.TabPages.Add(Me.TabPage(i))
                     tabPlusAdd()
                 End If
+                ' The parts are sized from the TabControl and anchored, so the page is in it first.
+                TabPartsInit(i)
                 Me.TabUse(i) = Form1.TabControl1.TabPages.IndexOf(Me.TabPage(i))
                 Form1.TabControl1.SelectedTab = Me.TabPage(i)
                 ' When "+" was chosen, cancelling that choice can put the earlier page back after this

@@ -121,7 +121,8 @@ Public Module App
 
     Public ReadOnly Property DocDirectory() As String
         Get
-            If Main Is Nothing Then Return Nothing
+            ' The folder is made by the program's first start; a program closed on purpose stays closed.
+            If e_thread Is Nothing Then Start()
             Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), "lorlatra", "cytology2")
         End Get
     End Property

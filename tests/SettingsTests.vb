@@ -9,6 +9,8 @@ Public Class SettingsTests
     Private Shared Sub CloseDialog(ByVal f As Form)
         f.Invoke(Sub() f.Close())
         WaitUntil(Function() Not f.Visible)
+        ' Lets the dialog's modal loop end before anything opens it again.
+        Threading.Thread.Sleep(500)
     End Sub
 
     <Fact>

@@ -76,6 +76,7 @@ Public Class StartTests
             Try
                 WaitUntil(Function() loads() = 1 AndAlso MainWindows().Except(before).Count = 1, 60000)
                 Dim window As String = MainWindows().Except(before).Single()
+                Threading.Thread.Sleep(3000)
                 Xdotool("windowfocus --sync " & window)
                 Xdotool("key ctrl+n")
                 WaitUntil(Function() loads() = 2 AndAlso MainWindows().Except(before).Count = 2, 60000)

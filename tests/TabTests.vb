@@ -34,6 +34,12 @@ Public Class TabTests
         UI(Sub() Main.ToolStripMenuItemNewTab.PerformClick())
         Assert.Equal(n + 1, Count)
         Assert.Equal(n - 1, Selected)
+        ' The new page's search box and browser lie inside the page.
+        UI(Sub()
+               Dim tab As Integer = Main.webTab.currentIndex()
+               Assert.True(Main.webTab.TabPage(tab).ClientRectangle.Contains(Main.webTab.TextSearch(tab).Bounds))
+               Assert.True(Main.webTab.TabPage(tab).ClientRectangle.Contains(Main.webTab.WebBrowser(tab).Bounds))
+           End Sub)
         UI(Sub() Main.TabControl1.SelectedIndex = Main.TabControl1.TabCount - 1)
         Assert.Equal(n + 2, Count)
         Assert.Equal(n, Selected)
