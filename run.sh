@@ -6,7 +6,7 @@ set -e
 cd "$(dirname "$0")"
 top=$(pwd)
 
-need="mono-complete xvfb xauth xdotool gcc python3-aiosmtpd python3-pyftpdlib"
+need="mono-complete xvfb xauth xdotool evilwm gcc python3-aiosmtpd python3-pyftpdlib"
 missing=$(for p in $need; do dpkg -s $p >/dev/null 2>&1 || echo $p; done)
 if [ -n "$missing" ]; then
     apt-get update -q && DEBIAN_FRONTEND=noninteractive apt-get install -y -q $missing
@@ -57,7 +57,8 @@ start)
     if [ -n "$DISPLAY" ]; then
         mono cytology2.exe "$@"
     else
-        xvfb-run -a -s "-screen 0 1280x1024x24" mono cytology2.exe "$@"
+        # a small window manager activates the window as a desktop does
+        xvfb-run -a -s "-screen 0 1280x1024x24" sh -c 'evilwm & exec mono cytology2.exe "$@"' sh "$@"
     fi
     ;;
 *)
