@@ -1654,8 +1654,8 @@ Public Class Form1
             Dim wb As WebBrowser = Nothing
             ' Picks the first created browser that takes focus, or the last created one if none
             ' does. Focus moves as a side effect.
-            For i As Integer = 0 To webTab.Length
-                If webTab.WebBrowser(i).Created Then
+            For i As Integer = 0 To webTab.Length - 1
+                If webTab.WebBrowser(i) IsNot Nothing AndAlso webTab.WebBrowser(i).Created Then
                     wb = webTab.WebBrowser(i)
                     wb.Focus()
                     If wb.ContainsFocus Then Exit For

@@ -127,6 +127,25 @@ Public Class ScreenToolsTests
     End Sub
 
     <Fact>
+    Public Sub BrowserRectangleIsSetEvenWhenNoBrowserTakesTheFocus()
+        PlaceMainWindow()
+        UI(Sub()
+               Dim browsers As WebBrowser() = Enumerable.Range(0, Main.webTab.Length()).Select(Function(i) CType(Main.webTab.WebBrowser(i), WebBrowser)).Where(Function(b) b IsNot Nothing AndAlso b.Created).ToArray()
+               For Each b As WebBrowser In browsers
+                   b.Parent.Enabled = False
+               Next
+               Try
+                   Assert.True(Main.setRectangle())
+                   Assert.Equal(browsers.Last().PointToScreen(Point.Empty).X, ScreenHwnd.e___screenHwnd_left)
+               Finally
+                   For Each b As WebBrowser In browsers
+                       b.Parent.Enabled = True
+                   Next
+               End Try
+           End Sub)
+    End Sub
+
+    <Fact>
     Public Sub SurveyShowsTheColourAndPositionUnderTheCursor()
         Dim patch As Form = Nothing
         UI(Sub()
