@@ -104,6 +104,20 @@ Public Module App
         Return text
     End Function
 
+    ''' <summary>
+    ''' Clicks a toolbar's × and answers No, then clicks it again and answers Yes: the toolbar
+    ''' stays, then is gone. Returns the question asked.
+    ''' </summary>
+    Public Function CloseAfterAsking(ByVal bar As ToolStrip, ByVal exitItem As ToolStripItem) As String
+        UIBegin(Sub() exitItem.PerformClick())
+        Dim question As String = AnswerMessage(DialogResult.No)
+        Assert.False(UI(Function() bar.IsDisposed))
+        UIBegin(Sub() exitItem.PerformClick())
+        AnswerMessage(DialogResult.Yes)
+        WaitUI(Function() bar.IsDisposed)
+        Return question
+    End Function
+
     Public Sub WaitUntil(ByVal condition As Func(Of Boolean), Optional ByVal timeout As Integer = 20000)
         Dim sw As Stopwatch = Stopwatch.StartNew()
         While Not condition()
@@ -160,6 +174,16 @@ Public Module Keyboard
         post(c, &H100, Keys.Enter)
         post(c, &H101, Keys.Enter)
     End Sub
+
+    ''' <summary>
+    ''' Runs Debian's xdotool, which focuses windows and presses keys on the X display as a user does.
+    ''' </summary>
+    Public Function Xdotool(ByVal args As String) As String
+        Dim p As Process = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim output As String = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Return output
+    End Function
 End Module
 
 ''' <summary>

@@ -74,12 +74,7 @@ Public Class ScreenToolsTests
         UI(Sub() items(2).PerformClick())
         Assert.Equal("typed text", UI(Function() Main.webTab.TextUrl(Main.webTab.currentIndex()).Text))
 
-        UIBegin(Sub() bar.Items(1).PerformClick())
-        Assert.Equal("文字送信メニューを閉じますか?", AnswerMessage(DialogResult.No))
-        Assert.False(UI(Function() bar.IsDisposed))
-        UIBegin(Sub() bar.Items(1).PerformClick())
-        AnswerMessage(DialogResult.Yes)
-        WaitUI(Function() bar.IsDisposed)
+        Assert.Equal("文字送信メニューを閉じますか?", CloseAfterAsking(bar, bar.Items(1)))
     End Sub
 
     <Fact>

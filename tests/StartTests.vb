@@ -56,13 +56,6 @@ Public Class StartTests
                         End Sub)
     End Sub
 
-    Friend Shared Function Xdotool(ByVal args As String) As String
-        Dim p As Process = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim output As String = p.StandardOutput.ReadToEnd()
-        p.WaitForExit()
-        Return output
-    End Function
-
     Private Shared Function MainWindows() As String()
         Return Xdotool("search --onlyvisible --name ^CYTOLOGY2$").Split(New Char() {ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
     End Function

@@ -68,12 +68,7 @@ Public Class TimerTests
                Assert.Equal("", bar.Items(1).Text)
            End Sub)
 
-        UIBegin(Sub() bar.Items(2).PerformClick())
-        Assert.Equal("タイマーを終了しますか?", AnswerMessage(DialogResult.No))
-        Assert.False(UI(Function() bar.IsDisposed))
-        UIBegin(Sub() bar.Items(2).PerformClick())
-        AnswerMessage(DialogResult.Yes)
-        WaitUI(Function() bar.IsDisposed)
+        Assert.Equal("タイマーを終了しますか?", CloseAfterAsking(bar, bar.Items(2)))
     End Sub
 
     <Fact>
@@ -82,12 +77,12 @@ Public Class TimerTests
         AddInTests.Ready("emergency.txt", AddInTests.LoggingAddIn(file))
         AddInTests.Execute()
         WaitUntil(Function() AddInTests.ReadLog(file) = "load;start;")
-        StartTests.Xdotool("windowfocus --sync " & UI(Function() Main.Handle.ToInt64()))
-        Process.Start("xdotool", "keydown shift ctrl alt").WaitForExit()
+        Xdotool("windowfocus --sync " & UI(Function() Main.Handle.ToInt64()))
+        Xdotool("keydown shift ctrl alt")
         Try
             WaitUntil(Function() AddInTests.ReadLog(file) = "load;start;stop;waited short True;", 10000)
         Finally
-            Process.Start("xdotool", "keyup shift ctrl alt").WaitForExit()
+            Xdotool("keyup shift ctrl alt")
         End Try
     End Sub
 
