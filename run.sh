@@ -6,7 +6,7 @@ set -e
 cd "$(dirname "$0")"
 top=$(pwd)
 
-need="mono-complete xvfb xauth xdotool evilwm gcc python3-aiosmtpd python3-pyftpdlib"
+need="mono-complete xvfb xauth xdotool evilwm gcc python3-aiosmtpd python3-pyftpdlib fonts-ipafont-gothic"
 missing=$(for p in $need; do dpkg -s $p >/dev/null 2>&1 || echo $p; done)
 if [ -n "$missing" ]; then
     apt-get update -q && DEBIAN_FRONTEND=noninteractive apt-get install -y -q $missing
@@ -43,9 +43,12 @@ smtp=$!
 ftp=$!
 trap 'kill $server $smtp $ftp 2>/dev/null' EXIT
 sleep 1
+[ "$1" = test ] && export HOME=$(mktemp -d)
+# Windows always has a desktop folder; a fresh home folder here has none
+dirs=${XDG_CONFIG_HOME:-$HOME/.config}/user-dirs.dirs
+mkdir -p "$([ -f "$dirs" ] && . "$dirs"; echo "${XDG_DESKTOP_DIR:-$HOME/Desktop}")"
 case "$1" in
 test)
-    export HOME=$(mktemp -d)
     cd tests/bin/Debug/net48
     xvfb-run -a -s "-screen 0 1280x1024x24" \
         mono "$packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe" Tests.dll -parallel none -noshadow
@@ -58,7 +61,7 @@ start)
         mono cytology2.exe "$@"
     else
         # a small window manager activates the window as a desktop does
-        xvfb-run -a -s "-screen 0 1280x1024x24" sh -c 'evilwm & exec mono cytology2.exe "$@"' sh "$@"
+        xvfb-run -a -s "-screen 0 1280x1024x24" sh -c 'evilwm -fn fixed & exec mono cytology2.exe "$@"' sh "$@"
     fi
     ;;
 *)

@@ -1372,7 +1372,7 @@ Public Class Form1
             Try
                 ' The add-in class must be named AddIn with no namespace around it. Std is looked
                 ' up the same way in the combined source.
-                compileTypeAddin = cResults.CompiledAssembly.GetType("AddIn")
+                compileTypeAddin = cResults.CompiledAssembly.GetType("AddIn", True)
             Catch ex
                 toolStripCompile("ERROR", "")
                 MessageBox.Show(Me, "プログラムコードはAddInクラスで作成します", APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)

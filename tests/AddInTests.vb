@@ -146,7 +146,8 @@ Public Class AddInTests
 
         WriteAddIn("noaddin.txt", "Public Class Other" & vbCrLf & "End Class" & vbCrLf)
         Choose("noaddin.txt")
-        Assert.Contains("New()", AnswerMessage(timeout:=60000))
+        Assert.Contains("プログラムコードはAddInクラスで作成します", AnswerMessage(timeout:=60000))
+        Assert.Equal("", StripText())
     End Sub
 
     <Fact>

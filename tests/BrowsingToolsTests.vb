@@ -52,7 +52,6 @@ Public Class BrowsingToolsTests
     <Fact>
     Public Sub ShortcutIsWrittenToTheDesktopFromThePageTitle()
         Dim desktop As String = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
-        Directory.CreateDirectory(desktop)
         Dim url As String = BrowsingTests.Page("shortcut.html", "A:b/c?")
         BrowsingTests.Go(url)
         UI(Sub() Main.ToolStripMenuItemShortcut.PerformClick())
