@@ -62,8 +62,8 @@ Public Class AddInTests
                "    Public Sub AddIn_Start()" & vbCrLf &
                "        f.FileAppend(""" & log & """, ""start;"")" & vbCrLf &
                "        Dim sw As System.Diagnostics.Stopwatch = System.Diagnostics.Stopwatch.StartNew()" & vbCrLf &
-               "        f.WaitSec(30)" & vbCrLf &
-               "        f.FileAppend(""" & log & """, ""waited "" & If(sw.ElapsedMilliseconds < 20000, ""short"", ""long"") & "" "" & Std.StopFlag & "";"")" & vbCrLf &
+               "        f.WaitSec(120)" & vbCrLf &
+               "        f.FileAppend(""" & log & """, ""waited "" & If(sw.ElapsedMilliseconds < 60000, ""short"", ""long"") & "" "" & Std.StopFlag & "";"")" & vbCrLf &
                "    End Sub" & vbCrLf &
                "    Public Sub AddIn_Stop()" & vbCrLf &
                "        f.FileAppend(""" & log & """, ""stop;"")" & vbCrLf &

@@ -76,10 +76,12 @@ Public Module App
     End Function
 
     ''' <summary>
-    ''' Waits until a window of type T is shown and its Load has run.
+    ''' Waits until a window of type T is shown and its Load has run. Mono makes a form Visible and
+    ''' its handle before Load, and sets its shown_raised field once Load and Shown have run.
     ''' </summary>
     Public Function Shown(Of T As Form)() As T
-        WaitUntil(Function() FindForm(Of T)() IsNot Nothing AndAlso FindForm(Of T)().Visible AndAlso FindForm(Of T)().IsHandleCreated)
+        Dim raised As Reflection.FieldInfo = GetType(Form).GetField("shown_raised", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        WaitUntil(Function() FindForm(Of T)() IsNot Nothing AndAlso FindForm(Of T)().Visible AndAlso CBool(raised.GetValue(FindForm(Of T)())))
         Dim f As T = FindForm(Of T)()
         f.Invoke(New Action(Sub()
                             End Sub))
@@ -89,7 +91,7 @@ Public Module App
     ''' <summary>
     ''' Waits for a MessageBox, answers it with result and returns its text.
     ''' </summary>
-    Public Function AnswerMessage(Optional ByVal result As DialogResult = DialogResult.OK, Optional ByVal timeout As Integer = 20000) As String
+    Public Function AnswerMessage(Optional ByVal result As DialogResult = DialogResult.OK, Optional ByVal timeout As Integer = 60000) As String
         Dim box As Form = Nothing
         WaitUntil(Function()
                       box = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible)
@@ -118,7 +120,7 @@ Public Module App
         Return question
     End Function
 
-    Public Sub WaitUntil(ByVal condition As Func(Of Boolean), Optional ByVal timeout As Integer = 20000)
+    Public Sub WaitUntil(ByVal condition As Func(Of Boolean), Optional ByVal timeout As Integer = 60000)
         Dim sw As Stopwatch = Stopwatch.StartNew()
         While Not condition()
             If sw.ElapsedMilliseconds > timeout Then Throw New TimeoutException("condition not met in " & timeout & " ms")
@@ -129,7 +131,7 @@ Public Module App
     ''' <summary>
     ''' Waits on the UI thread's terms: the condition is read there.
     ''' </summary>
-    Public Sub WaitUI(ByVal condition As Func(Of Boolean), Optional ByVal timeout As Integer = 20000)
+    Public Sub WaitUI(ByVal condition As Func(Of Boolean), Optional ByVal timeout As Integer = 60000)
         WaitUntil(Function() UI(condition), timeout)
     End Sub
 

@@ -50,6 +50,7 @@ Public Class ScreenToolsTests
         Dim buttons As Button() = UI(Function() panel.FlowLayoutPanel1.Controls.OfType(Of Button).ToArray())
         Assert.Equal({"first", url, ""}, UI(Function() buttons.Select(Function(b) b.Text).ToArray()))
         UI(Sub() buttons(1).PerformClick())
+        Assert.Equal(url, UI(Function() Main.webTab.TextUrl(tab).Text))
         BrowsingTests.Completed(tab, url)
         UI(Sub() panel.Close())
         Assert.Equal(200, UI(Function() Main.initial.strPanelOffsetX))

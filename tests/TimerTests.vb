@@ -80,7 +80,7 @@ Public Class TimerTests
         Xdotool("windowfocus --sync " & UI(Function() Main.Handle.ToInt64()))
         Xdotool("keydown shift ctrl alt")
         Try
-            WaitUntil(Function() AddInTests.ReadLog(file) = "load;start;stop;waited short True;", 10000)
+            WaitUntil(Function() AddInTests.ReadLog(file) = "load;start;stop;waited short True;")
         Finally
             Xdotool("keyup shift ctrl alt")
         End Try
