@@ -10,6 +10,7 @@ Public Class ExWebBrowser
 
     Private e_cookie As AxHost.ConnectionPointCookie
     Private e_sink As ExWebBrowserEventSink
+    Private e_enabledChanging As Boolean
 
     Public Event NewWindow2(ByVal sender As Object, ByVal e As WebBrowserNewWindow2EventArgs)
 
@@ -41,6 +42,28 @@ Public Class ExWebBrowser
             Return Me.Document.Title
         End Get
     End Property
+
+    ''' <summary>
+    ''' Mono's Control.OnEnabledChanged repaints through Refresh, which WebBrowser overrides to reload
+    ''' the page, so every modal dialog reloaded each tab twice. While Enabled changes, Refresh only
+    ''' repaints, as on Windows; the reload button still reloads.
+    ''' </summary>
+    Protected Overrides Sub OnEnabledChanged(ByVal e As EventArgs)
+        e_enabledChanging = True
+        Try
+            MyBase.OnEnabledChanged(e)
+        Finally
+            e_enabledChanging = False
+        End Try
+    End Sub
+
+    Public Overrides Sub Refresh()
+        If e_enabledChanging Then
+            Invalidate()
+        Else
+            MyBase.Refresh()
+        End If
+    End Sub
 
     Protected Overrides Sub CreateSink()
         MyBase.CreateSink()

@@ -73,6 +73,19 @@ Public Class BrowsingTests
     End Sub
 
     <Fact>
+    Public Sub AModalDialogLeavesThePagesAsTheyAre()
+        Using server As New Loopback()
+            Go(server.Address & "kept")
+            UIBegin(Sub() Main.ToolStripMenuItemVersion.PerformClick())
+            Dim dialog As FormVersion = Shown(Of FormVersion)()
+            dialog.Invoke(Sub() dialog.Close())
+            WaitUntil(Function() Not dialog.Visible)
+            Go(server.Address & "after")
+            Assert.Equal(1, server.Requests.Where(Function(r) r(0) = "/kept").Count())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SearchBoxEnterAndSearchButtonNavigateToTheSearchAddress()
         Dim tab As Integer = Current
         Dim expected As String = "http://www.google.co.jp/search?hl=ja&ie=UTF-8&q=" & Uri.EscapeUriString("日本 語") & "&pws=0"

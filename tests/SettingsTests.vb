@@ -63,8 +63,7 @@ Public Class SettingsTests
         File.WriteAllText(latest, "9.1.0.0")
         settings.BeginInvoke(Sub() settings.ButtonCheckNewVersion.PerformClick())
         Assert.Contains("新しいバージョンが見つかりました", AnswerMessage(DialogResult.Yes))
-        WaitUntil(Function() File.Exists(log))
-        Assert.StartsWith("currentversion=" & GetType(Form1).Assembly.GetName().Version.ToString() & " 9.1.0.0 http://updates.example/application/cytology2_9.1.0.0.zip log.txt", File.ReadAllText(log))
+        WaitUntil(Function() File.Exists(log) AndAlso File.ReadAllText(log).StartsWith("currentversion=" & GetType(Form1).Assembly.GetName().Version.ToString() & " 9.1.0.0 http://updates.example/application/cytology2_9.1.0.0.zip log.txt"))
 
         Dim proxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
         Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:1")
@@ -97,8 +96,8 @@ Public Class SettingsTests
                         list.RadioNotepad.Checked = True
                         ClickCell(list.DataGridViewAddIn, "Edit", row)
                     End Sub)
-        WaitUntil(Function() File.Exists(Path.Combine(home, "notepad.exe.log")))
-        Assert.Contains(UI(Function() Main.addInDirectory) & "\listed.txt", File.ReadAllText(Path.Combine(home, "notepad.exe.log")))
+        Dim edited As String = UI(Function() Main.addInDirectory) & "\listed.txt"
+        WaitUntil(Function() File.Exists(Path.Combine(home, "notepad.exe.log")) AndAlso File.ReadAllText(Path.Combine(home, "notepad.exe.log")).Contains(edited))
         list.Invoke(Sub() list.RadioTxt.Checked = True)
         Assert.Equal(1, UI(Function() Main.initial.TextEditor))
 
