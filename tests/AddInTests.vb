@@ -26,7 +26,7 @@ Public Class AddInTests
     Friend Shared Sub Ready(ByVal name As String, ByVal code As String)
         WriteAddIn(name, code)
         Choose(name)
-        WaitUntil(Function() StripText() = Path.GetFileNameWithoutExtension(name) & ":実行(&E)|停止(&X)", 60000)
+        WaitUntil(Function() StripText() = Path.GetFileNameWithoutExtension(name) & ":実行(&E)|停止(&X)")
     End Sub
 
     Friend Shared Function StripText() As String
@@ -131,22 +131,22 @@ Public Class AddInTests
 
         WriteAddIn("broken.txt", "Public Class AddIn" & vbCrLf & block.Substring(0, 60) & "!!!!" & vbCrLf & vbCrLf & "End Class" & vbCrLf)
         Choose("broken.txt")
-        Assert.Contains("圧縮コードが破損しています", AnswerMessage(timeout:=60000))
-        WaitUntil(Function() StripText() = "broken:実行(&E)|停止(&X)", 60000)
+        Assert.Contains("圧縮コードが破損しています", AnswerMessage())
+        WaitUntil(Function() StripText() = "broken:実行(&E)|停止(&X)")
     End Sub
 
     <Fact>
     Public Sub CompileErrorsAreListedAndAFileWithoutAddInIsReported()
         WriteAddIn("error.txt", "Public Class AddIn" & vbCrLf & "    Public Sub AddIn_Load()" & vbCrLf & "        Undefined()" & vbCrLf & "    End Sub" & vbCrLf & "End Class" & vbCrLf)
         Choose("error.txt")
-        Dim message As String = AnswerMessage(timeout:=60000)
+        Dim message As String = AnswerMessage()
         Assert.Contains("Line:3 Column:", message)
         Assert.Contains("BC30451", message)
         Assert.Equal("", StripText())
 
         WriteAddIn("noaddin.txt", "Public Class Other" & vbCrLf & "End Class" & vbCrLf)
         Choose("noaddin.txt")
-        Assert.Contains("プログラムコードはAddInクラスで作成します", AnswerMessage(timeout:=60000))
+        Assert.Contains("プログラムコードはAddInクラスで作成します", AnswerMessage())
         Assert.Equal("", StripText())
     End Sub
 

@@ -34,7 +34,7 @@ Public Module App
         WaitUntil(Function()
                       e_main = Application.OpenForms.Cast(Of Form).ToArray().OfType(Of Form1).FirstOrDefault(Function(f) f.Visible AndAlso Not before.Contains(f))
                       Return e_main IsNot Nothing
-                  End Function, 60000)
+                  End Function)
         WaitUntil(Function()
                       Dim splash As SplashScreen1 = FindForm(Of SplashScreen1)()
                       If splash Is Nothing Then Return True
@@ -91,18 +91,18 @@ Public Module App
     ''' <summary>
     ''' Waits for a MessageBox, answers it with result and returns its text.
     ''' </summary>
-    Public Function AnswerMessage(Optional ByVal result As DialogResult = DialogResult.OK, Optional ByVal timeout As Integer = 60000) As String
+    Public Function AnswerMessage(Optional ByVal result As DialogResult = DialogResult.OK) As String
         Dim box As Form = Nothing
         WaitUntil(Function()
                       box = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible)
                       Return box IsNot Nothing
-                  End Function, timeout)
+                  End Function)
         Dim text As String = Nothing
         box.Invoke(Sub()
                        text = CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
                        box.DialogResult = result
                    End Sub)
-        WaitUntil(Function() Not box.Visible OrElse box.IsDisposed, timeout)
+        WaitUntil(Function() Not box.Visible OrElse box.IsDisposed)
         Return text
     End Function
 
@@ -131,8 +131,8 @@ Public Module App
     ''' <summary>
     ''' Waits on the UI thread's terms: the condition is read there.
     ''' </summary>
-    Public Sub WaitUI(ByVal condition As Func(Of Boolean), Optional ByVal timeout As Integer = 60000)
-        WaitUntil(Function() UI(condition), timeout)
+    Public Sub WaitUI(ByVal condition As Func(Of Boolean))
+        WaitUntil(Function() UI(condition))
     End Sub
 
     Public ReadOnly Property DocDirectory() As String
