@@ -6,7 +6,7 @@ set -e
 cd "$(dirname "$0")"
 top=$(pwd)
 
-need="mono-complete xvfb xauth xdotool evilwm gcc python3-aiosmtpd python3-pyftpdlib fonts-ipafont-gothic"
+need="mono-complete xvfb xauth xdotool evilwm gcc openssl python3-aiosmtpd python3-pyftpdlib fonts-ipafont-gothic"
 missing=$(for p in $need; do dpkg -s $p >/dev/null 2>&1 || echo $p; done)
 if [ -n "$missing" ]; then
     apt-get update -q && DEBIAN_FRONTEND=noninteractive apt-get install -y -q $missing
@@ -22,10 +22,23 @@ for dir in src/bin/Debug/net48 tests/bin/Debug/net48; do
     cp stubs/mono-webkit/bin/Debug/net48/mono-webkit*.dll stubs/vck.exe $dir/
 done
 
+[ "$1" = test ] && export HOME=$(mktemp -d)
+# the update server's certificate for updates.example, made once a home folder and trusted by
+# Mono for this user only
+certs=$HOME/.config/cytology2-update-server
+if [ ! -f $certs/updates.pfx ]; then
+    mkdir -p $certs
+    openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj /CN=updates.example -addext subjectAltName=DNS:updates.example \
+        -addext basicConstraints=critical,CA:FALSE -keyout $certs/updates.key -out $certs/updates.pem 2>/dev/null
+    openssl pkcs12 -export -certpbe PBE-SHA1-3DES -keypbe PBE-SHA1-3DES -macalg sha1 -passout pass: \
+        -inkey $certs/updates.key -in $certs/updates.pem -out $certs/updates.pfx
+    cert-sync --user $certs/updates.pem >/dev/null
+fi
+
 # the update server's stand-in, reached as the HTTP proxy; loopback addresses go direct
 state=$(mktemp -d)
 echo 2.0.0.0 > $state/latest
-mono stubs/update-server/bin/Debug/net48/update-server.exe $state/port $state/latest &
+mono stubs/update-server/bin/Debug/net48/update-server.exe $state/port $state/latest $certs/updates.pfx &
 server=$!
 trap 'kill $server 2>/dev/null' EXIT
 while [ ! -s $state/port ]; do sleep 0.1; done
@@ -43,7 +56,6 @@ smtp=$!
 ftp=$!
 trap 'kill $server $smtp $ftp 2>/dev/null' EXIT
 sleep 1
-[ "$1" = test ] && export HOME=$(mktemp -d)
 # Windows always has a desktop folder; a fresh home folder here has none
 dirs=${XDG_CONFIG_HOME:-$HOME/.config}/user-dirs.dirs
 mkdir -p "$([ -f "$dirs" ] && . "$dirs"; echo "${XDG_DESKTOP_DIR:-$HOME/Desktop}")"

@@ -3,7 +3,7 @@ Imports System.Net.NetworkInformation
 
 Public Class C_VersionCheck
     'このプログラムの配布場所
-    Private Const VERUPURL As String = "http://updates.example/application/vercheck.php"
+    Private Const VERUPURL As String = "https://updates.example/application/vercheck.php"
     Private Const SOFTWARENAME As String = "cytology2"
 
     '一度だけのバージョンアップチェック用のタイマコントロール
@@ -47,10 +47,10 @@ Public Class C_VersionCheck
 
             Try
                 'WebClient オブジェクト作成
-                Dim wc As New WebClient()
+                Using wc As New WebClient()
 
                 'ダウンロードしたファイルのデータ(stream)を取得する
-                Dim st As IO.Stream = _
+                Using st As IO.Stream = _
                     wc.OpenRead( _
                         VERUPURL + "?software=" + SOFTWARENAME + _
                         "&version=" + System.Windows.Forms.Application.ProductVersion)
@@ -71,8 +71,10 @@ Public Class C_VersionCheck
                 End While
 
                 'ダウンロード参照開放処理
-                st.Close()
-                wc.Dispose()
+                End Using
+                End Using
+                ' An empty answer holds no version, so it is not taken for a new one.
+                If newversion(0) = "" Then Throw New IO.InvalidDataException("empty answer")
 
                 If newversion(0) <> "0" Then
                     '新しいバージョンが見つかった場合
@@ -84,7 +86,7 @@ Public Class C_VersionCheck
                            = DialogResult.Yes Then
                         'バージョンアップ実行が指定された場合
                         'バージョンアップツールを起動する
-                        Dim runtarget As String = IO.Directory.GetCurrentDirectory + "\" + "vck.exe"
+                        Dim runtarget As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "vck.exe")
                         'パラメータに自身のバージョン、取得したインターネット上のバージョン、該当するバージョンファイル
                         'log.txt(差分) 本体ファイル　を渡す。
                         Process.Start(runtarget, "currentversion=" + Windows.Forms.Application.ProductVersion + " " + _

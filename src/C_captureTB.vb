@@ -352,6 +352,7 @@ Public Class C_captureTB
         Dim capTop As Integer = formWhite.top + borderSizeW
 
         ' 形式は32bpp
+        Dim lastBmp As Bitmap = capBmp
         capBmp = New Bitmap(capWidth, capHeight, Imaging.PixelFormat.Format32bppArgb)
         ' ビットマップの作成
         Using gr As Graphics = Graphics.FromImage(capBmp)
@@ -365,6 +366,8 @@ Public Class C_captureTB
         If formInfo IsNot Nothing Then
             formInfoPictureBox.BackgroundImage = capBmp
         End If
+        ' The earlier capture is shown nowhere now, so it is freed.
+        If lastBmp IsNot Nothing Then lastBmp.Dispose()
 
         ' 黒フォームの透過性を元に戻す
         For i As Integer = 0 To 3
@@ -389,7 +392,7 @@ Public Class C_captureTB
             MessageBox.Show(Form1, "まだキャプチャーされていません", "サイトロジー2", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Else
             ' ファイルダイヤログ
-            Dim fileDialogPng As New SaveFileDialog
+            Using fileDialogPng As New SaveFileDialog
             fileDialogPng.Filter = "PNGファイル(*.png)|*.png|すべてのファイル(*.*)|*.*"
             If fileDialogPng.ShowDialog = DialogResult.OK Then
                 Dim ext As String = ""
@@ -409,6 +412,7 @@ Public Class C_captureTB
                 capBmp.Save(pngFileName, Imaging.ImageFormat.Png)
                 MessageBox.Show(Form1, pngFileName + " で保存しました", "サイトロジー2", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
+            End Using
             ' キャプチャー枠の表示
             tsButtonShow_Click()
 
@@ -438,7 +442,7 @@ Public Class C_captureTB
             MessageBox.Show(Form1, "まだキャプチャーされていません", "サイトロジー2", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Else
             ' ファイルダイヤログ
-            Dim fileDialogPng As New SaveFileDialog
+            Using fileDialogPng As New SaveFileDialog
             fileDialogPng.Filter = "BMPファイル(*.bmp)|*.bmp|すべてのファイル(*.*)|*.*"
             If fileDialogPng.ShowDialog = DialogResult.OK Then
                 Dim ext As String = ""
@@ -454,6 +458,7 @@ Public Class C_captureTB
                 capBmp.Save(bmpFileName, Imaging.ImageFormat.Bmp)
                 MessageBox.Show(Form1, bmpFileName + " で保存しました", "サイトロジー2", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
+            End Using
             ' キャプチャー枠の表示
             tsButtonShow_Click()
 

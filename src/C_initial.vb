@@ -254,8 +254,14 @@ Public Class C_initial
         If System.IO.File.Exists(xml) Then
             Dim serializer As New System.Xml.Serialization.XmlSerializer(GetType(C_initial))
             Dim loadStream As New System.IO.FileStream(xml, System.IO.FileMode.Open)
-            loadClass = CType(serializer.Deserialize(loadStream), C_initial)
-            loadStream.Close()
+            Try
+                loadClass = CType(serializer.Deserialize(loadStream), C_initial)
+            Catch ex As InvalidOperationException
+                ' A broken file gets the same defaults as a missing one.
+                resetInit()
+            Finally
+                loadStream.Close()
+            End Try
         Else
             ' A missing file gets the same defaults as a reset.
             resetInit()
@@ -290,7 +296,8 @@ Public Class C_initial
                 If stream IsNot Nothing Then serializer.Serialize(stream, saveClass)
             End Using
         Catch ex As Exception
-            ' Any failure to write is dropped silently and the caller gets no indication.
+            ' A failure to write is told, as the settings are lost.
+            MessageBox.Show(Form1, "設定を保存できませんでした" & vbCrLf & ex.Message, "サイトロジー2", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
     End Sub 'Save

@@ -495,11 +495,11 @@ Friend Class C_webTab
         End If
         ' StatusText holds the link under the pointer when the popup is requested. Any value
         ' starting with "http" (https included) is used as is; otherwise the focused element's
-        ' href on the selected tab is tried.
+        ' href in the browser that requested the popup is tried.
         Dim href As String = DirectCast(sender, System.Windows.Forms.WebBrowser).StatusText
 
         If href.StartsWith("http") = False Then
-            href = Form1.webTab.WebBrowser(Form1.webTab.currentIndex()).Document.ActiveElement.GetAttribute("href")
+            href = DirectCast(sender, System.Windows.Forms.WebBrowser).Document.ActiveElement.GetAttribute("href")
             If href.StartsWith("http") = False Then
 
                 'GetAttribute(url)がうまくいかないときの対処コード移植

@@ -6,6 +6,13 @@ Partial Public Class Class_cacheClear
 Private Interface IUrlHistoryStg2
         Inherits IUrlHistoryStg
 
+        ' COM interop gives this interface's native table only the members declared here, so the
+        ' IUrlHistoryStg members are declared again, first and in their order.
+        Shadows Sub AddUrl(<MarshalAs(UnmanagedType.LPWStr)> ByVal pocsUrl As String, <MarshalAs(UnmanagedType.LPWStr)> ByVal pocsTitle As String, ByVal dwFlags As UInt32)
+        Shadows Sub DeleteUrl(<MarshalAs(UnmanagedType.LPWStr)> ByVal pocsUrl As String, ByVal dwFlags As UInt32)
+        Shadows Sub QueryUrl(<MarshalAs(UnmanagedType.LPWStr)> ByVal pocsUrl As String, ByVal dwFlags As UInt32, ByRef lpSTATURL As STATURL)
+        Shadows Sub BindToObject(<MarshalAs(UnmanagedType.LPWStr)> ByVal pocsUrl As String, ByRef riid As Guid, <MarshalAs(UnmanagedType.IUnknown)> ByRef ppvOut As Object)
+        Shadows Function EnumUrls() As IEnumSTATURL
         'IUrlHistoryStg2 Methods
 Sub AddUrlAndNotify(<MarshalAs(UnmanagedType.LPWStr)> ByVal pocsUrl As String, <MarshalAs(UnmanagedType.LPWStr)> ByVal pocsTitle As String, ByVal dwFlags As UInt32, <MarshalAs(UnmanagedType.Bool)> ByVal fWriteHistory As Boolean, <MarshalAs(UnmanagedType.IUnknown)> ByVal poctNotify As Object, <MarshalAs(UnmanagedType.IUnknown)> ByVal punkISFolder As Object)
         ''' <summary>
@@ -59,15 +66,15 @@ Private Class UrlHistoryImpl
         Private Sub AddUrlAndNotify(ByVal pocsUrl As String, ByVal pocsTitle As String, ByVal dwFlags As UInt32, ByVal fWriteHistory As Boolean, ByVal poctNotify As Object, ByVal punkISFolder As Object) Implements IUrlHistoryStg2.AddUrlAndNotify
         End Sub
         'IUrlHistoryStg
-        <MethodImpl(MethodImplOptions.InternalCall)> Private Sub AddUrl(ByVal pocsUrl As String, ByVal pocsTitle As String, ByVal dwFlags As UInt32) Implements IUrlHistoryStg.AddUrl
+        <MethodImpl(MethodImplOptions.InternalCall)> Private Sub AddUrl(ByVal pocsUrl As String, ByVal pocsTitle As String, ByVal dwFlags As UInt32) Implements IUrlHistoryStg.AddUrl, IUrlHistoryStg2.AddUrl
         End Sub
-        <MethodImpl(MethodImplOptions.InternalCall)> Private Sub DeleteUrl(ByVal pocsUrl As String, ByVal dwFlags As UInt32) Implements IUrlHistoryStg.DeleteUrl
+        <MethodImpl(MethodImplOptions.InternalCall)> Private Sub DeleteUrl(ByVal pocsUrl As String, ByVal dwFlags As UInt32) Implements IUrlHistoryStg.DeleteUrl, IUrlHistoryStg2.DeleteUrl
         End Sub
-        <MethodImpl(MethodImplOptions.InternalCall)> Private Sub QueryUrl(ByVal pocsUrl As String, ByVal dwFlags As UInt32, ByRef lpSTATURL As STATURL) Implements IUrlHistoryStg.QueryUrl
+        <MethodImpl(MethodImplOptions.InternalCall)> Private Sub QueryUrl(ByVal pocsUrl As String, ByVal dwFlags As UInt32, ByRef lpSTATURL As STATURL) Implements IUrlHistoryStg.QueryUrl, IUrlHistoryStg2.QueryUrl
         End Sub
-        <MethodImpl(MethodImplOptions.InternalCall)> Private Sub BindToObject(ByVal pocsUrl As String, ByRef riid As Guid, ByRef ppvOut As Object) Implements IUrlHistoryStg.BindToObject
+        <MethodImpl(MethodImplOptions.InternalCall)> Private Sub BindToObject(ByVal pocsUrl As String, ByRef riid As Guid, ByRef ppvOut As Object) Implements IUrlHistoryStg.BindToObject, IUrlHistoryStg2.BindToObject
         End Sub
-        <MethodImpl(MethodImplOptions.InternalCall)> Private Function EnumUrls() As IEnumSTATURL Implements IUrlHistoryStg.EnumUrls
+        <MethodImpl(MethodImplOptions.InternalCall)> Private Function EnumUrls() As IEnumSTATURL Implements IUrlHistoryStg.EnumUrls, IUrlHistoryStg2.EnumUrls
         End Function
     End Class
 

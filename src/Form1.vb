@@ -319,11 +319,11 @@ Public Class Form1
         ToolStripMenuItemAddInSelect.DropDownItems.Clear()
         'ファイル名を拾う
         Try
-            ' Subfolders are searched too, but only the file name is kept for the menu.
+            ' Subfolders are searched too, and the menu keeps the path below the add-in folder.
             fileNames = System.IO.Directory.GetFiles(addInDirectory, "*.txt", System.IO.SearchOption.AllDirectories)
             For Each fileName In fileNames
                 dropItem = New ToolStripMenuItem
-                dropItem.Text = System.IO.Path.GetFileName(fileName).Replace("&", "&&")
+                dropItem.Text = fileName.Substring(addInDirectory.Length + 1).Replace("&", "&&")
 
                 ToolStripMenuItemAddInSelect.DropDownItems.Add(dropItem)
                 AddHandler dropItem.Click, AddressOf ToolStripMenuItemaddinSelectAddIn
@@ -341,8 +341,8 @@ Public Class Form1
         Dim LFlag As Boolean
         'アドインプログラムテキストファイル名に変換する
         Dim fName As String
-        ' The menu text had "&" doubled, so this undoes it to get the file name back. Only the
-        ' file name is kept, so the file is opened directly under addInDirectory.
+        ' The menu text had "&" doubled, so this undoes it to get the path below addInDirectory
+        ' back, where the file is opened.
         fName = sender.ToString.Replace("&&", "&")
         LText = ""
         LFlag = False
@@ -726,10 +726,12 @@ Public Class Form1
         RemoveHandler webTab.ButtonBack(current).MouseHover, AddressOf buttonBack_mouseHover
         RemoveHandler webTab.ButtonBack(current).MouseMove, AddressOf buttonBack_mouseMove
         RemoveHandler webTab.ButtonBack(current).MouseLeave, AddressOf buttonBack_mouseLeave
+        RemoveHandler webTab.ButtonBack(current).EnabledChanged, AddressOf buttonBack_enabledChanged
         RemoveHandler webTab.ButtonForward(current).Click, AddressOf buttonForward_click
         RemoveHandler webTab.ButtonForward(current).MouseHover, AddressOf buttonForward_mouseHover
         RemoveHandler webTab.ButtonForward(current).MouseMove, AddressOf buttonForward_mouseMove
         RemoveHandler webTab.ButtonForward(current).MouseLeave, AddressOf buttonForward_mouseLeave
+        RemoveHandler webTab.ButtonForward(current).EnabledChanged, AddressOf buttonForward_enabledChanged
         RemoveHandler webTab.ButtonReload(current).Click, AddressOf buttonReload_click
         RemoveHandler webTab.ButtonReload(current).MouseHover, AddressOf buttonReload_mouseHover
         RemoveHandler webTab.ButtonReload(current).MouseMove, AddressOf buttonReload_mouseMove
@@ -771,7 +773,7 @@ Public Class Form1
         '進むボタンの使用可能状況を変更する
         webTab.ButtonForward(current).Enabled = webTab.WebBrowser(current).CanGoForward()
         'アドレスバーに表示しているURLを変更する
-        text = Uri.EscapeUriString(webTab.WebBrowser(current).Url.ToString())
+        text = webTab.WebBrowser(current).Url.AbsoluteUri
         webTab.TextUrl(current).Text = text
         'タブの名前を変更する
         If webTab.WebBrowser(current).DocumentTitle.Length > 20 Then
@@ -866,8 +868,9 @@ Public Class Form1
     Private Function makeSearchUrl(ByVal current As Integer) As String
         Dim text As String
         Dim url As String
-        ' EscapeUriString percent-encodes spaces and non-ASCII text, so "a b" becomes "a%20b".
-        text = Uri.EscapeUriString(webTab.TextSearch(current).Text)
+        ' EscapeDataString percent-encodes spaces, non-ASCII text and the query's own characters
+        ' such as "&", "#" and "+", so "a b&c" becomes "a%20b%26c".
+        text = Uri.EscapeDataString(webTab.TextSearch(current).Text)
         url = "http://www.google.co.jp/search?hl=ja&ie=UTF-8&q=" & text & "&pws=0"
         Return url
     End Function
@@ -1334,6 +1337,7 @@ Public Class Form1
         ' missing, the stream is Nothing and the StreamReader constructor throws.
         f_template = assemblies.GetManifestResourceStream("cytology2.CompileClass.txt")
         s_template = New System.IO.StreamReader(f_template, System.Text.Encoding.UTF8).ReadToEnd
+        f_template.Close()
 
         'コンパイラオブジェクトの作成 
         cProvider = New Microsoft.VisualBasic.VBCodeProvider()

@@ -77,7 +77,7 @@ Public Class FormHtml
         TreeView1.Nodes(0).Nodes(0).Nodes.Add("GetElementsByName")
         Call treeSetName(htmlCode)
 
-        TreeView1.Nodes(0).Nodes.Add("GetElementByTagName")
+        TreeView1.Nodes(0).Nodes.Add("GetElementsByTagName")
         Call treeSetTagName(htmlCode)
 
         TreeView1.Nodes(0).Nodes.Add("GetElementById")
@@ -346,7 +346,7 @@ Public Class FormHtml
                     searchStr2 = "name="
                     selectByNameFlag = True
 
-                Case "GetElementByTagName"
+                Case "GetElementsByTagName"
                     searchStr += "." & ff
                     searchStr2 = "<"
                     selectByTagNameFlag = True
@@ -367,10 +367,10 @@ Public Class FormHtml
                     Continue For
 
                 Case Else
-                    ' A step starting with a digit is an index node. It is added as (n) and used
-                    ' as the match number to highlight; any other text becomes a quoted argument.
-                    Select Case ff.Chars(0)
-                        Case "0"c, "1"c, "2"c, "3"c, "4"c, "5"c, "6"c, "7"c, "8"c, "9"c
+                    ' A step of digits only is an index node. It is added as (n) and used as the
+                    ' match number to highlight; any other text becomes a quoted argument.
+                    Select Case True
+                        Case ff.Trim("0123456789".ToCharArray()) = ""
                             searchStr += "(" & ff & ")"
                             searchNum = ff
                             selectNumFlag = True
@@ -440,10 +440,12 @@ Public Class FormHtml
             For Each ss As String In sp
                 Dim sp2 As String() = Split(ss, searchStr2)
                 If sp2.Length > 1 Then
-                    flags = True
+                    ' The first piece follows the searchStr1 match that ended ss, the later ones a
+                    ' searchStr2 match.
+                    Dim mark As String = searchStr1
 
-                    ' flags marks the first piece, the text before the first match, which gets no
-                    ' marker in front of it. Every later piece is preceded by the marker, drawn
+                    ' flags marks the first piece of the text, before the first match, which gets
+                    ' no marker in front of it. Every later piece is preceded by its marker, drawn
                     ' red when it is match number searchNum and orange otherwise.
                     For Each ss2 As String In sp2
                         'テキスト表示
@@ -459,9 +461,9 @@ Public Class FormHtml
                             End If
 
                             If searchNumCount = searchNum Then
-                                Call htmlCodeAddText(searchStr2, Color.Red)
+                                Call htmlCodeAddText(mark, Color.Red)
                             Else
-                                Call htmlCodeAddText(searchStr2, Color.DarkOrange)
+                                Call htmlCodeAddText(mark, Color.DarkOrange)
                             End If
                             searchNumCount += 1
 
@@ -470,6 +472,7 @@ Public Class FormHtml
                         End If
 
                         Call htmlCodeAddText(ss2, Color.Gray)
+                        mark = searchStr2
                     Next
                 Else
 

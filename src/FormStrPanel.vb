@@ -383,7 +383,7 @@ Public Class FormStrPanel
     End Sub
 
     Private Sub sortUp10(ByVal rowIndex As Integer)
-        For i As Integer = 0 To 10
+        For i As Integer = 0 To 9
             sortUp(rowIndex)
             rowIndex -= 1
             ' The loop stops once the row reaches the top, since sortUp does nothing at row 0.
@@ -394,7 +394,8 @@ Public Class FormStrPanel
     ''' ソートボタンがクリックされた時、上へ移動する
     ''' </summary>
     Private Sub sortUp(ByVal rowIndex As Integer)
-        If rowIndex = 0 Then Exit Sub
+        ' The trailing new row at RowCount - 1 holds no entry to move.
+        If rowIndex = 0 OrElse rowIndex >= DataGridView1.RowCount - 1 Then Exit Sub
         ' Only the name and text columns are swapped. The button columns show fixed column text.
         Dim v1 As Object = DataGridView1(0, rowIndex - 1).Value
         Dim v2 As Object = DataGridView1(1, rowIndex - 1).Value
@@ -422,7 +423,7 @@ Public Class FormStrPanel
 
     Private Sub sortDown10(ByVal rowIndex As Integer)
         ' There is no early exit; sortDown does nothing once the last data row is reached.
-        For i As Integer = 0 To 10
+        For i As Integer = 0 To 9
             sortDown(rowIndex)
             rowIndex += 1
         Next

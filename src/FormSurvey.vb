@@ -86,6 +86,8 @@ Public Class FormSurvey
 
         in_screen.Dispose()
 
+        ' The picture of the last tick is freed as this one takes its place.
+        If PictureMagnify.Image IsNot Nothing Then PictureMagnify.Image.Dispose()
         PictureMagnify.Image = un_wk_bitmap
 
         wkScreenHwnd = New ScreenHwnd

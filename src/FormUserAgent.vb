@@ -238,9 +238,8 @@ Public Class FormUserAgent
 
     ''' <summary>
     ''' Moves the entry at rowIndex upward one row at a time through sortUp. It stops when the entry
-    ''' reaches row 0, or after 11 moves, because count is checked after it is incremented and the
-    ''' exit comes when it reaches 11. For example, from row 20 it ends at row 9, and from row 5 it
-    ''' ends at row 0 after 5 moves.
+    ''' reaches row 0, or after 10 moves. For example, from row 20 it ends at row 10, and from row 5
+    ''' it ends at row 0 after 5 moves.
     ''' </summary>
     Private Sub sortUp10(ByVal rowIndex As Integer)
         Dim count As Integer = 0
@@ -254,7 +253,7 @@ Public Class FormUserAgent
                 Exit Sub
             End If
             count += 1
-            If count > 10 Then
+            If count >= 10 Then
                 Exit Sub
             End If
         End While
@@ -266,8 +265,8 @@ Public Class FormUserAgent
     ''' follow the entry. The button columns hold no per-row values and need no swap.
     ''' </summary>
     Private Sub sortUp(ByVal rowIndex As Integer)
-        ' Row 0 has no row above it.
-        If rowIndex = 0 Then
+        ' Row 0 has no row above it, and the blank new-entry row at RowCount - 1 holds no entry.
+        If rowIndex = 0 OrElse rowIndex >= DataGridView1.RowCount - 1 Then
             Exit Sub
         End If
         ' Values are held as Object, so a Nothing cell moves as Nothing instead of turning into an
@@ -300,12 +299,12 @@ Public Class FormUserAgent
     End Sub
 
     ''' <summary>
-    ''' Calls sortDown 11 times, since i runs from 0 to 10 inclusive. Once the entry reaches the
+    ''' Calls sortDown 10 times, since i runs from 0 to 9 inclusive. Once the entry reaches the
     ''' last real row, the remaining calls do nothing. For example, with 29 entries (RowCount 30),
-    ''' from row 25 it ends at row 28 after 3 real moves, and from row 5 it ends at row 16.
+    ''' from row 25 it ends at row 28 after 3 real moves, and from row 5 it ends at row 15.
     ''' </summary>
     Private Sub sortDown10(ByVal rowIndex As Integer)
-        For i As Integer = 0 To 10
+        For i As Integer = 0 To 9
             sortDown(rowIndex)
             ' rowIndex follows the moved entry, which is now one row lower.
             rowIndex += 1

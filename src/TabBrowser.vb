@@ -19,11 +19,10 @@ Public Class TabBrowser
 
 
   ''' <summary>
-  ''' This resets the shared notification flag, so constructing any instance turns
-  ''' document-completed notifications off until a handler is added again.
+  ''' The shared notification flag follows the handlers: it is set while any handler is added.
   ''' </summary>
   Public Sub New()
-    e_DocumentCompletedEvent_Enable = False
+    e_DocumentCompletedEvent_Enable = e_DocumentCompletedEventEvent IsNot Nothing
   End Sub
 
   Public Property TabText() As String
@@ -133,8 +132,7 @@ Public Class TabBrowser
     Private Shared Event e_DocumentCompletedEvent As EventHandler
     Shared e_DocumentCompletedEvent_Enable As Boolean
     Friend Shared Sub Document___Completed()
-        ' Raised only while the flag is set. Removing any one handler clears it for all the others
-        ' too.
+        ' Raised only while the flag is set, that is while a handler is added.
         If Not e_DocumentCompletedEvent_Enable Then Return
         RaiseEvent e_DocumentCompletedEvent(New TabBrowser, New EventArgs)
     End Sub
@@ -145,6 +143,7 @@ Public Class TabBrowser
     Public Sub DocumentCompletedEventRemove(ByVal eh As EventHandler)
         e_DocumentCompletedEvent_Enable = False
         RemoveHandler e_DocumentCompletedEvent, eh
+        e_DocumentCompletedEvent_Enable = e_DocumentCompletedEventEvent IsNot Nothing
     End Sub
 
 

@@ -106,8 +106,8 @@ Public Class WebFtp
                 Return -1
             End If
 
-            Dim reqStream As Stream = ftpReq.GetRequestStream()
-            Dim sourceStream As New FileStream(localFilepath, FileMode.Open, FileAccess.Read)
+            Using reqStream As Stream = ftpReq.GetRequestStream()
+            Using sourceStream As New FileStream(localFilepath, FileMode.Open, FileAccess.Read)
             Dim buffer((1024) - 1) As Byte
             Do While (True)
                 Dim readcount As Integer = sourceStream.Read(buffer, 0, buffer.Length)
@@ -120,8 +120,8 @@ Public Class WebFtp
             Loop
 
 
-            sourceStream.Close()
-            reqStream.Close()
+            End Using
+            End Using
 
             Dim ftpResp As FtpWebResponse = ftpReq.GetResponse()
             Dim StatusCode As Integer = ftpResp.StatusCode
@@ -224,8 +224,9 @@ Public Class WebFtp
             Dim responseStream As Stream
             Dim StatusCode As Integer
             With CType(ftpReq.GetResponse, FtpWebResponse)
+              Try
                 responseStream = .GetResponseStream
-                Dim wr As New FileStream(localFilepath, FileMode.Create, FileAccess.Write)
+                Using wr As New FileStream(localFilepath, FileMode.Create, FileAccess.Write)
                 Dim buffer((1024) - 1) As Byte
 
                 Do While True
@@ -239,10 +240,13 @@ Public Class WebFtp
                     End If
 
                 Loop
-                wr.Close()
+                End Using
                 responseStream.Close()
                 StatusCode = .StatusCode
+              Finally
+                ' Closing the response also closes its stream, when the read fails too.
                 .Close()
+              End Try
             End With
 
             If StatusCode = 226 Then
@@ -270,6 +274,7 @@ Public Class WebFtp
             End If
 
             Dim ftpResp As FtpWebResponse = ftpReq.GetResponse()
+            Try
             Dim responseStream As Stream = ftpResp.GetResponseStream()
             Dim ms As New MemoryStream()
             Dim buffer( _
@@ -295,6 +300,9 @@ Public Class WebFtp
             End If
 
             Return vbNullString
+            Finally
+                ftpResp.Close()
+            End Try
         Catch ex As Exception
             Return vbNullString
         End Try

@@ -138,8 +138,8 @@ Public Class WebMail
     End Sub
     Public Function Send() As Boolean
         Try
-            Dim msg As New System.Net.Mail.MailMessage(e_mailfrom, e_mailto, e_subject, e_body)
-            Dim smtp As New System.Net.Mail.SmtpClient
+            Using msg As New System.Net.Mail.MailMessage(e_mailfrom, e_mailto, e_subject, e_body)
+            Using smtp As New System.Net.Mail.SmtpClient
 
             smtp.Host = e_host
             smtp.Port = e_port
@@ -148,8 +148,8 @@ Public Class WebMail
             smtp.EnableSsl = False
 
             smtp.Send(msg)
-            msg.Dispose()
-            smtp.Dispose()
+            End Using
+            End Using
 
             Return True
         Catch ex As Exception

@@ -51,7 +51,7 @@ Friend Class FormAddIn
     End Sub
 
     Private Sub loadAddIn()
-        ' Subfolders are searched too, but each row shows only the file name.
+        ' Subfolders are searched too, and each row shows the path below the add-in folder.
         Dim tgtFiles As String() = Directory.GetFiles(Form1.addInDirectory, "*.txt", System.IO.SearchOption.AllDirectories)
         DataGridViewAddIn.Rows.Clear()
         For Each tgtFile As String In tgtFiles
@@ -60,7 +60,7 @@ Friend Class FormAddIn
             Dim sr As StreamReader = New StreamReader(tgtFile, System.Text.Encoding.GetEncoding("shift_jis"))
             Dim str As String = sr.ReadLine
             sr.Close()
-            DataGridViewAddIn.Rows.Add(System.IO.Path.GetFileName(tgtFile), str)
+            DataGridViewAddIn.Rows.Add(tgtFile.Substring(Form1.addInDirectory.Length + 1), str)
         Next
         DataGridViewAddIn.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
     End Sub
@@ -76,10 +76,11 @@ Friend Class FormAddIn
                 If System.IO.File.Exists(Form1.addInDirectory + "\" + System.IO.Path.GetFileName(filename)) Then
                     If MessageBox.Show(Me, System.IO.Path.GetFileName(filename) & " : 既に同名ファイルが存在します。上書きコピーしますか？", "サイトロジー2", _
                                   MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk) = Windows.Forms.DialogResult.Yes Then
-                        ' File.Copy without the overwrite flag throws if the target exists, so the
-                        ' old file is deleted first.
+                        ' The chosen file is read before the old one is deleted, as it may be that
+                        ' same file in the add-in folder.
+                        Dim data As Byte() = File.ReadAllBytes(filename)
                         File.Delete(Form1.addInDirectory + "\" + System.IO.Path.GetFileName(filename))
-                        File.Copy(filename, Form1.addInDirectory + "\" + System.IO.Path.GetFileName(filename))
+                        File.WriteAllBytes(Form1.addInDirectory + "\" + System.IO.Path.GetFileName(filename), data)
                         MessageBox.Show(Me, System.IO.Path.GetFileName(filename) & " を準備しました" & vbCrLf, "サイトロジー2", _
                             MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                     End If

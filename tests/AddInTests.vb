@@ -177,6 +177,7 @@ Public Class AddInTests
                          "    Sub Completed(sender As Object, e As EventArgs)" & vbCrLf &
                          "        Dim f As Object = Activator.CreateInstance(Std.Type___StdFunc)" & vbCrLf &
                          "        f.FileWrite(""" & log & """, sender.WebBrowser.DocumentTitle & "" "" & (Std.Type___ExcelSheet Is Nothing))" & vbCrLf &
+                         "        sender.DocumentCompletedEventRemove(New EventHandler(AddressOf Completed))" & vbCrLf &
                          "        Std.AddressOf___exitAddIn.DynamicInvoke()" & vbCrLf &
                          "    End Sub" & vbCrLf &
                          "End Class" & vbCrLf)
@@ -184,6 +185,34 @@ Public Class AddInTests
         WaitUntil(Function() ReadLog(log) = "AddIn True")
         WaitUI(Function() Not CType(Main.ToolStrip2.Items(0), ToolStripButton).Checked)
         Assert.True(UI(Function() Std.e___StopFlag))
+    End Sub
+
+    <Fact>
+    Public Sub DocumentCompletedReachesEachHandlerUntilItIsRemoved()
+        Dim one As String = BrowsingTests.Page("one.html", "One")
+        Dim two As String = BrowsingTests.Page("two.html", "Two")
+        Dim log As String = Mark("completed.log")
+        Ready("completed.txt", "Public Class AddIn" & vbCrLf &
+                               "    Dim f As Object = Activator.CreateInstance(Std.Type___StdFunc)" & vbCrLf &
+                               "    Public Sub AddIn_Start()" & vbCrLf &
+                               "        Dim tb As Object = Activator.CreateInstance(Std.Type___TabBrowser)" & vbCrLf &
+                               "        tb.DocumentCompletedEventAdd(New EventHandler(AddressOf Second))" & vbCrLf &
+                               "        tb.DocumentCompletedEventAdd(New EventHandler(AddressOf First))" & vbCrLf &
+                               "        tb.Navigate(""" & one & """)" & vbCrLf &
+                               "    End Sub" & vbCrLf &
+                               "    Sub First(sender As Object, e As EventArgs)" & vbCrLf &
+                               "        f.FileAppend(""" & log & """, ""first "" & sender.WebBrowser.DocumentTitle & "";"")" & vbCrLf &
+                               "        sender.DocumentCompletedEventRemove(New EventHandler(AddressOf First))" & vbCrLf &
+                               "        sender.Navigate(""" & two & """)" & vbCrLf &
+                               "    End Sub" & vbCrLf &
+                               "    Sub Second(sender As Object, e As EventArgs)" & vbCrLf &
+                               "        f.FileAppend(""" & log & """, ""second "" & sender.WebBrowser.DocumentTitle & "";"")" & vbCrLf &
+                               "        If sender.WebBrowser.DocumentTitle = ""Two"" Then sender.DocumentCompletedEventRemove(New EventHandler(AddressOf Second))" & vbCrLf &
+                               "    End Sub" & vbCrLf &
+                               "End Class" & vbCrLf)
+        Execute()
+        WaitUntil(Function() ReadLog(log) = "second One;first One;second Two;")
+        [Stop]()
     End Sub
 
     <Fact>

@@ -34,6 +34,11 @@ Public Class BrowsingToolsTests
                               Assert.Equal(second, CStr(dialog.DataGridView1(1, 0).Value))
                               ClickCell(dialog.DataGridView1, "↑", 1)
                               Assert.Equal(first, CStr(dialog.DataGridView1(1, 0).Value))
+                              ' ↑ on the blank new-entry row moves no entry into it.
+                              Dim blank As Integer = dialog.DataGridView1.RowCount - 1
+                              Dim last As String = CStr(dialog.DataGridView1(1, blank - 1).Value)
+                              ClickCell(dialog.DataGridView1, "↑", blank)
+                              Assert.Equal(last, CStr(dialog.DataGridView1(1, blank - 1).Value))
                               ClickCell(dialog.DataGridView1, "選択", 1)
                               Assert.Equal(second, dialog.TextUserAgentSelect.Text)
                               dialog.Close()
@@ -66,7 +71,7 @@ Public Class BrowsingToolsTests
 
     <Fact>
     Public Sub HtmlCodeHelpShowsTheSourceTreeAndWritesTheCodeLine()
-        Dim url As String = BrowsingTests.Page("form.html", "Form", "<form action=""x""><input name=""q""><input id=""go"" type=""submit""></form>")
+        Dim url As String = BrowsingTests.Page("form.html", "Form", "<form action=""x""><input name=""q""><input id=""go"" type=""submit""></form><p id=""3col"">a<b name=""r"">b<b name=r>c</p>")
         BrowsingTests.Go(url)
         UI(Sub() Main.ToolStripMenuItemHtml.PerformClick())
         Dim help As FormHtml = FindForm(Of FormHtml)()
@@ -83,7 +88,18 @@ Public Class BrowsingToolsTests
         help.BeginInvoke(Sub() help.ButtonClipboard.PerformClick())
         Assert.Contains("GetElementsByName", AnswerMessage())
         Assert.StartsWith(".WebBrowser.Document.All.GetElementsByName(""q"")(0)", help.Invoke(Function() Clipboard.GetText()))
-        help.Invoke(Sub() help.Close())
+        help.Invoke(Sub()
+                        ' A quoted and a bare match in one stretch both stay in the text, the
+                        ' second one marked.
+                        help.TreeView1.SelectedNode = help.TreeView1.Nodes(0).Nodes(0).Nodes(0).Nodes(1).Nodes(1)
+                        Assert.Contains("a<b name=""r"">b<b name=r>c", help.RichTextHtml.Text)
+                        Assert.Equal("name=r>c", help.RichTextHtml.Text.Substring(help.RichTextHtml.SelectionStart, 8))
+                        help.TreeView1.SelectedNode = help.TreeView1.Nodes(0).Nodes(2).Nodes(1)
+                        Assert.Equal(".WebBrowser.Document.GetElementById(""3col"")", help.TextResult.Text)
+                        help.TreeView1.SelectedNode = help.TreeView1.Nodes(0).Nodes(1).Nodes(0)
+                        Assert.StartsWith(".WebBrowser.Document.GetElementsByTagName(", help.TextResult.Text)
+                        help.Close()
+                    End Sub)
     End Sub
 
 End Class

@@ -60,10 +60,15 @@ Public Class SettingsTests
         settings.BeginInvoke(Sub() settings.ButtonCheckNewVersion.PerformClick())
         Assert.Equal("現在のバージョンは最新です。", AnswerMessage())
 
+        ' The update is asked for over https, and its updater is started from the program's folder
+        ' whatever the current folder is.
         File.WriteAllText(latest, "9.1.0.0")
+        Dim current As String = Directory.GetCurrentDirectory()
+        Directory.SetCurrentDirectory(Path.GetTempPath())
         settings.BeginInvoke(Sub() settings.ButtonCheckNewVersion.PerformClick())
         Assert.Contains("新しいバージョンが見つかりました", AnswerMessage(DialogResult.Yes))
-        WaitUntil(Function() File.Exists(log) AndAlso File.ReadAllText(log).StartsWith("currentversion=" & GetType(Form1).Assembly.GetName().Version.ToString() & " 9.1.0.0 http://updates.example/application/cytology2_9.1.0.0.zip log.txt"))
+        WaitUntil(Function() File.Exists(log) AndAlso File.ReadAllText(log).StartsWith("currentversion=" & GetType(Form1).Assembly.GetName().Version.ToString() & " 9.1.0.0 https://updates.example/application/cytology2_9.1.0.0.zip log.txt"))
+        Directory.SetCurrentDirectory(current)
 
         Dim proxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
         Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:1")
@@ -89,6 +94,12 @@ Public Class SettingsTests
         AnswerFileDialog(source)
         Assert.Contains("上書きコピーしますか", AnswerMessage(DialogResult.Yes))
         AnswerMessage()
+        ' The add-in folder's own file, chosen again, is kept.
+        list.BeginInvoke(Sub() list.ButtonAdd.PerformClick())
+        AnswerFileDialog(Path.Combine(DocDirectory, "addin", "listed.txt"))
+        Assert.Contains("上書きコピーしますか", AnswerMessage(DialogResult.Yes))
+        Assert.Contains("listed.txt を準備しました", AnswerMessage())
+        Assert.StartsWith("'first line", File.ReadAllText(Path.Combine(DocDirectory, "addin", "listed.txt")))
         Dim row As Integer = list.Invoke(Function() list.DataGridViewAddIn.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells(0).Value) = "listed.txt").Index)
         Assert.Equal("'first line", list.Invoke(Function() CStr(list.DataGridViewAddIn(1, row).Value)))
 

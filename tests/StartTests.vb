@@ -17,6 +17,12 @@ Public Class StartTests
         App.Start()
         Assert.Equal(New Size(777, 555), UI(Function() Main.Size))
         Assert.Equal(777, UI(Function() Main.initial.Width))
+
+        ' A broken init.xml gives the defaults, as a missing one does.
+        App.Stop()
+        File.WriteAllText(Path.Combine(DocDirectory, "init.xml"), "<?xml version=""1.0""?><C_initial><Width>")
+        App.Start()
+        Assert.True(UI(Function() Main.initial.strPanelAddEnter))
     End Sub
 
     <Fact>
