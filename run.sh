@@ -23,7 +23,7 @@ for dir in src/bin/Debug/net48 tests/bin/Debug/net48; do
 done
 
 [ "$1" = test ] && export HOME=$(mktemp -d)
-# the update server's certificate for updates.example, made once a home folder and trusted by
+# the update server's certificate for updates.example, made once for each home folder and trusted by
 # Mono for this user only
 certs=$HOME/.config/cytology2-update-server
 if [ ! -f $certs/updates.pfx ]; then

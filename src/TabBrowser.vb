@@ -141,7 +141,6 @@ Public Class TabBrowser
         e_DocumentCompletedEvent_Enable = True
     End Sub
     Public Sub DocumentCompletedEventRemove(ByVal eh As EventHandler)
-        e_DocumentCompletedEvent_Enable = False
         RemoveHandler e_DocumentCompletedEvent, eh
         e_DocumentCompletedEvent_Enable = e_DocumentCompletedEventEvent IsNot Nothing
     End Sub
