@@ -313,7 +313,6 @@ Public Class Form1
         Dim fileNames() As String
         Dim fileName As String
         Dim dropItem As ToolStripMenuItem
-        Dim ex As Exception
 
         'ドロップリスト初期化
         ToolStripMenuItemAddInSelect.DropDownItems.Clear()
@@ -328,7 +327,7 @@ Public Class Form1
                 ToolStripMenuItemAddInSelect.DropDownItems.Add(dropItem)
                 AddHandler dropItem.Click, AddressOf ToolStripMenuItemaddinSelectAddIn
             Next
-        Catch ex
+        Catch ex As Exception
             MessageBox.Show(Me, "アドインプログラムファイル一覧が読み取りでオープン出来ませんでした" & vbCrLf & addInDirectory + "\" + URLLISTFILE, APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
@@ -815,7 +814,7 @@ Public Class Form1
         TabBrowser.UserAgent = FormUserAgent.TextUserAgentSelect.Text
         ' The user agent is set just before this, as on every navigation path here, so a change in
         ' FormUserAgent takes effect on the next request.
-        CType(webTab.WebBrowser(current), WebBrowser).Refresh()
+        webTab.WebBrowser(current).Refresh()
     End Sub
 
     '「ダウンロード」ボタンのクリックイベント
@@ -1042,7 +1041,6 @@ Public Class Form1
     ''' </summary>
     Friend Function integerVal(ByVal stTarget As String) As Integer
 
-        Dim strNum As String
         Dim bolSign As Boolean
         Dim i As Integer
         Dim lngLength As Integer
@@ -1310,9 +1308,6 @@ Public Class Form1
         Dim s_template As String
         Dim er As CompilerError
         Dim tmp As String
-        Dim tmp2 As String
-        Dim ex As Exception
-        Dim ex2 As Exception
 
         'コンパイル処理
         If programCode Is Nothing OrElse _
@@ -1365,9 +1360,8 @@ Public Class Form1
             tmp = ""
             'エラーを表示する
             For Each er In cResults.Errors
-                tmp2 = "Line:" & er.Line & " Column:" & er.Column _
-                       & " :" & er.ErrorNumber & ":" & er.ErrorText
-                tmp += tmp2 & vbCrLf
+                tmp += "Line:" & er.Line & " Column:" & er.Column _
+                       & " :" & er.ErrorNumber & ":" & er.ErrorText & vbCrLf
             Next
             toolStripCompile("ERROR", "")
             MessageBox.Show(Me, tmp, APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -1377,14 +1371,14 @@ Public Class Form1
                 ' The add-in class must be named AddIn with no namespace around it. Std is looked
                 ' up the same way in the combined source.
                 compileTypeAddin = cResults.CompiledAssembly.GetType("AddIn", True)
-            Catch ex
+            Catch ex As Exception
                 toolStripCompile("ERROR", "")
                 MessageBox.Show(Me, "プログラムコードはAddInクラスで作成します", APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End Try
             Try
                 compileTypeStandard = cResults.CompiledAssembly.GetType("Std")
-            Catch ex2
+            Catch ex As Exception
                 toolStripCompile("ERROR", "")
                 MessageBox.Show(Me, "クラスStdを組み込みできませんでした", APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
@@ -1430,7 +1424,6 @@ Public Class Form1
 
     'インスタンスのメソッド実行（AddIn_Load）
     Private Sub addInLoad()
-        Dim ex As Exception
         ' AddIn_Load is optional. GetMethod sees only public methods, so a private AddIn_Load is
         ' skipped.
         If compileTypeAddin.GetMethod("AddIn_Load") Is Nothing Then
@@ -1441,7 +1434,7 @@ Public Class Form1
                                               Nothing,
                                               AddInInstance,
                                               New Object() {})
-            Catch ex
+            Catch ex As Exception
                 MessageBox.Show(Me, "ユーザープログラム実行中にエラーが発生しました 開始場所:AddIn_Load()" + vbCrLf + _
                 vbCrLf + ex.ToString(), APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
@@ -1458,7 +1451,6 @@ Public Class Form1
         If Not FormSetting.CheckEmergency.Checked Then
             emergencyInstance = New C_emergency(True)
         End If
-        Dim ex As Exception
         ' StopFlag is cleared before each start so a stop left from the previous run does not end
         ' this one at once.
         compileTypeStandard.GetProperty("StopFlag").
@@ -1477,7 +1469,7 @@ Public Class Form1
                                               Nothing,
                                               AddInInstance,
                                               New Object() {})
-            Catch ex
+            Catch ex As Exception
                 MessageBox.Show(Me, "ユーザープログラム実行中にエラーが発生しました 開始場所:AddIn_Start()" + vbCrLf + _
                 vbCrLf + ex.ToString(), APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
@@ -1490,7 +1482,6 @@ Public Class Form1
         If ToolStrip2ButtonExec Is Nothing OrElse
            Not ToolStrip2ButtonExec.Checked Then Return
         'AddIn終了
-        Dim ex As Exception
         ' StopFlag is raised before AddIn_Stop is called, so add-in loops polling it can end while
         ' AddIn_Stop runs.
         compileTypeStandard.GetProperty("StopFlag").
@@ -1506,7 +1497,7 @@ Public Class Form1
                                               Nothing,
                                               AddInInstance,
                                               New Object() {})
-            Catch ex
+            Catch ex As Exception
                 MessageBox.Show(Me, "ユーザープログラム実行中にエラーが発生しました 開始場所:AddIn_Stop()" + vbCrLf + _
                 vbCrLf + ex.ToString(), APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
@@ -1532,52 +1523,51 @@ Public Class Form1
     'クラスのインスタンス生成後の処理
     Private Function executeInitial() As Boolean
 
-        Dim ex As Exception
         Try
             ' Type.GetType with a name not qualified by assembly searches only the executing
             ' assembly and mscorlib. A name that is not found yields Nothing, which is passed on
             ' as it is.
-            Dim test1 As Type = System.Type.GetType("cytology2.ScreenHwnd")
-            Dim test2 As Type = System.Type.GetType("cytology2.ClientHwnd")
-            Dim test3 As Type = System.Type.GetType("cytology2.TextLabel")
-            Dim test4 As Type = System.Type.GetType("cytology2.TabBrowser")
-            Dim test5 As Type = System.Type.GetType("cytology2.StdFunc")
-            Dim test6 As Type = System.Type.GetType("cytology2.ExcelSheet")
-            Dim test7 As Type = System.Type.GetType("cytology2.WebMail")
-            Dim test8 As Type = System.Type.GetType("cytology2.WebFtp")
+            Dim typeScreenHwnd As Type = System.Type.GetType("cytology2.ScreenHwnd")
+            Dim typeClientHwnd As Type = System.Type.GetType("cytology2.ClientHwnd")
+            Dim typeTextLabel As Type = System.Type.GetType("cytology2.TextLabel")
+            Dim typeTabBrowser As Type = System.Type.GetType("cytology2.TabBrowser")
+            Dim typeStdFunc As Type = System.Type.GetType("cytology2.StdFunc")
+            Dim typeExcelSheet As Type = System.Type.GetType("cytology2.ExcelSheet")
+            Dim typeWebMail As Type = System.Type.GetType("cytology2.WebMail")
+            Dim typeWebFtp As Type = System.Type.GetType("cytology2.WebFtp")
             ' GetProperty returns Nothing when the template lacks a property, and the call on it
             ' then throws. The catch reports every such case with one message.
             compileTypeStandard.GetProperty("Type___ScreenHwnd").
                                 SetValue(Nothing,
-                                         test1,
+                                         typeScreenHwnd,
                                          Nothing)
             compileTypeStandard.GetProperty("Type___ClientHwnd").
                                 SetValue(Nothing,
-                                         test2,
+                                         typeClientHwnd,
                                          Nothing)
             compileTypeStandard.GetProperty("Type___TextLabel").
                                 SetValue(Nothing,
-                                         test3,
+                                         typeTextLabel,
                                          Nothing)
             compileTypeStandard.GetProperty("Type___TabBrowser").
                                 SetValue(Nothing,
-                                         test4,
+                                         typeTabBrowser,
                                          Nothing)
             compileTypeStandard.GetProperty("Type___StdFunc").
                                 SetValue(Nothing,
-                                         test5,
+                                         typeStdFunc,
                                          Nothing)
             compileTypeStandard.GetProperty("Type___ExcelSheet").
                                 SetValue(Nothing,
-                                         test6,
+                                         typeExcelSheet,
                                          Nothing)
             compileTypeStandard.GetProperty("Type___WebMail").
                                 SetValue(Nothing,
-                                         test7,
+                                         typeWebMail,
                                          Nothing)
             compileTypeStandard.GetProperty("Type___WebFtp").
                                 SetValue(Nothing,
-                                         test8,
+                                         typeWebFtp,
                                          Nothing)
             ' These delegates give the compiled code callbacks into this form. Their signatures
             ' must match the property types in the template, or SetValue throws.
@@ -1620,7 +1610,7 @@ Public Class Form1
                                          Nothing)
             stopFlag(False)
 
-        Catch ex
+        Catch ex As Exception
             toolStripCompile("ERROR", "")
             MessageBox.Show(Me, "アドインプログラムの実行準備ができませんでした", APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
@@ -1652,7 +1642,6 @@ Public Class Form1
             Return True
         End If
 
-        Dim ex As Exception
         Try
             '基準となるWebBrowser
             Dim wb As WebBrowser = Nothing
@@ -1675,7 +1664,7 @@ Public Class Form1
             ScreenHwnd.e___screenHwnd_right = wbP.X + wb.Right
             ScreenHwnd.e___screenHwnd_bottom = wbP.Y + wb.Bottom
 
-        Catch ex
+        Catch ex As Exception
             ' Any exception gives False, including the case where no browser was created and wb
             ' stays Nothing.
             Return False
