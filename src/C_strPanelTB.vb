@@ -12,7 +12,7 @@ Public Class C_strPanelTB
     Private ddItemButtonHwnd As ToolStripButton
     Private ddItemCheckExec As CheckBox
     Private ddButtonExit As ToolStripButton
-    Private Form1initiale_strPanelNameLength As Integer
+    Private strPanelNameLength As Integer
 
     Friend Sub New(ByVal ToolStripC As ToolStripContainer)
         ToolStripContainer1 = ToolStripC
@@ -51,14 +51,14 @@ Public Class C_strPanelTB
         getHwnd()
         ' The count is kept so that closing detaches exactly the buttons built here, even if the
         ' settings arrays change later.
-        Form1initiale_strPanelNameLength = Form1.initial.e_strPanelName.Length
+        strPanelNameLength = Form1.initial.e_strPanelName.Length
     End Sub 'New
 
     Private Sub ddButtonExit_Click()
-        If MessageBox.Show(Form1, "文字送信メニューを閉じますか?", "サイトロジー2", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) _
+        If MessageBox.Show(Form1, "文字送信メニューを閉じますか?", Form1.APPNAME, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) _
                 <> Windows.Forms.DialogResult.Yes Then Exit Sub
         ' Handlers are detached before the strip is removed and disposed.
-        For i As Integer = 0 To Form1initiale_strPanelNameLength - 1
+        For i As Integer = 0 To strPanelNameLength - 1
             RemoveHandler strButton(i).Click, AddressOf strButton_Click
         Next
         RemoveHandler ddButtonExit.Click, AddressOf ddButtonExit_Click
@@ -134,8 +134,8 @@ Public Class C_strPanelTB
         Dim tsb As ToolStripButton = CType(sender, ToolStripButton)
         Dim i As Integer = CInt(tsb.Tag)
         chw.PostText(Form1.initial.e_strPanelStr(i))
-        ' 13 is the Enter key code, posted after the text only while the checkbox is ticked.
-        If ddItemCheckExec.Checked Then chw.PostKey(13)
+        ' Enter is posted after the text only while the checkbox is ticked.
+        If ddItemCheckExec.Checked Then chw.PostKey(Keys.Enter)
         ' Lets pending messages be processed before the click handler returns.
         Application.DoEvents()
     End Sub 'strButton_Click

@@ -362,8 +362,8 @@ Public Class FormStrPanel
         Dim pushedbutton As Button = DirectCast(sender, Button)
         now = pushedbutton.Tag
         chw.PostText(Form1.initial.e_strPanelStr(now))
-        ' 13 is the Enter key, sent only when "Enter付加" is on.
-        If Form1.initial.strPanelAddEnter Then chw.PostKey(13)
+        ' Enter is sent only when "Enter付加" is on.
+        If Form1.initial.strPanelAddEnter Then chw.PostKey(Keys.Enter)
         Application.DoEvents()
         strButtonEnable(True)
     End Sub

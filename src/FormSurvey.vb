@@ -22,7 +22,7 @@ Public Class FormSurvey
 
     End Sub
 
-    Private Sub FormSurvey_FormClosing(ByVal sender2 As Object, ByVal e2 As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub FormSurvey_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         timer01.Enabled = False
         RemoveHandler timer01.Tick, timer01EventHandler

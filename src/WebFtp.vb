@@ -108,7 +108,7 @@ Public Class WebFtp
 
             Using reqStream As Stream = ftpReq.GetRequestStream()
             Using sourceStream As New FileStream(localFilepath, FileMode.Open, FileAccess.Read)
-            Dim buffer((1024) - 1) As Byte
+            Dim buffer(1023) As Byte
             Do While (True)
                 Dim readcount As Integer = sourceStream.Read(buffer, 0, buffer.Length)
                 If (readcount = 0) Then
@@ -127,7 +127,7 @@ Public Class WebFtp
             Dim StatusCode As Integer = ftpResp.StatusCode
             ftpResp.Close()
 
-            If StatusCode = 226 Then
+            If StatusCode = FtpStatusCode.ClosingData Then
                 Return uploaded
             End If
 
@@ -153,7 +153,7 @@ Public Class WebFtp
 
             Dim reqStream As Stream = ftpReq.GetRequestStream()
             Dim sourceStream As New MemoryStream(Encoding.UTF8.GetBytes(localStr))
-            Dim buffer((1024) - 1) As Byte
+            Dim buffer(1023) As Byte
             Do While (True)
                 Dim readcount As Integer = sourceStream.Read(buffer, 0, buffer.Length)
                 If (readcount = 0) Then
@@ -172,7 +172,7 @@ Public Class WebFtp
             Dim StatusCode As Integer = ftpResp.StatusCode
             ftpResp.Close()
 
-            If StatusCode = 226 Then
+            If StatusCode = FtpStatusCode.ClosingData Then
                 Return uploaded
             End If
 
@@ -227,7 +227,7 @@ Public Class WebFtp
               Try
                 responseStream = .GetResponseStream
                 Using wr As New FileStream(localFilepath, FileMode.Create, FileAccess.Write)
-                Dim buffer((1024) - 1) As Byte
+                Dim buffer(1023) As Byte
 
                 Do While True
                     Dim readcount As Integer = responseStream.Read(buffer, 0, buffer.Length)
@@ -249,7 +249,7 @@ Public Class WebFtp
               End Try
             End With
 
-            If StatusCode = 226 Then
+            If StatusCode = FtpStatusCode.ClosingData Then
                 Return downloaded
             End If
 
@@ -277,8 +277,7 @@ Public Class WebFtp
             Try
             Dim responseStream As Stream = ftpResp.GetResponseStream()
             Dim ms As New MemoryStream()
-            Dim buffer( _
-(1024) - 1) As Byte
+            Dim buffer(1023) As Byte
             Do While (True)
                 Dim readcount As Integer = responseStream.Read(buffer, 0, buffer.Length)
                 If (readcount = 0) Then
@@ -295,7 +294,7 @@ Public Class WebFtp
             Dim StatusCode As Integer = ftpResp.StatusCode
             ftpResp.Close()
 
-            If StatusCode = 226 Then
+            If StatusCode = FtpStatusCode.ClosingData Then
                 Return str
             End If
 
