@@ -80,7 +80,7 @@ Public Class C_VersionCheck
                     '新しいバージョンが見つかった場合
                     If MessageBox.Show(Form1, _
                                            "サイトロジー2の新しいバージョンが見つかりました。バージョンアップしますか?", _
-                                           "サイトロジー2", _
+                                           Form1.APPNAME, _
                                            MessageBoxButtons.YesNo, _
                            System.Windows.Forms.MessageBoxIcon.Information) _
                            = DialogResult.Yes Then
@@ -107,7 +107,7 @@ Public Class C_VersionCheck
                         '新しいバージョンが無い場合
                         MessageBox.Show(Form1, _
                                                "現在のバージョンは最新です。", _
-                                               "サイトロジー2", _
+                                               Form1.APPNAME, _
                                                MessageBoxButtons.OK, _
                                System.Windows.Forms.MessageBoxIcon.Information)
                     End If
@@ -117,7 +117,7 @@ Public Class C_VersionCheck
                 If mode = 1 Then
                     MessageBox.Show(Form1, _
                                            "最新バージョン情報は取得できませんでした。しばらく時間を置いてからお試しください。", _
-                                           "サイトロジー2", _
+                                           Form1.APPNAME, _
                                            MessageBoxButtons.OK, _
                            System.Windows.Forms.MessageBoxIcon.Information)
                 End If
@@ -127,7 +127,7 @@ Public Class C_VersionCheck
             If mode = 1 Then
                 MessageBox.Show(Form1, _
                                        "最新バージョンを確認するにはインターネットに接続されている必要があります。", _
-                                       "サイトロジー2", _
+                                       Form1.APPNAME, _
                                        MessageBoxButtons.OK, _
                            System.Windows.Forms.MessageBoxIcon.Exclamation)
 

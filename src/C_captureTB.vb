@@ -156,7 +156,7 @@ Public Class C_captureTB
         ' キャプチャー枠が表示されていれば隠す
         tsButtonHide_Click()
         ' 確認
-        Dim result As DialogResult = MessageBox.Show(Form1, "ブラウザ内キャプチャメニューを閉じますか?", "サイトロジー2", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
+        Dim result As DialogResult = MessageBox.Show(Form1, "ブラウザ内キャプチャメニューを閉じますか?", Form1.APPNAME, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
         If result = Windows.Forms.DialogResult.Yes Then
             ' すでに作成された黒い範囲外の枠のフォームがあればそれを削除する
             For i As Integer = 0 To 3
@@ -389,7 +389,7 @@ Public Class C_captureTB
         tsButtonHide_Click()
         ' キャプチャー済ビットマップがない場合(無効)
         If capBmp Is Nothing Then
-            MessageBox.Show(Form1, "まだキャプチャーされていません", "サイトロジー2", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Form1, "まだキャプチャーされていません", Form1.APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Else
             ' ファイルダイヤログ
             Using fileDialogPng As New SaveFileDialog
@@ -410,7 +410,7 @@ Public Class C_captureTB
                 ' A failing Save is not caught, so the handler exits before the frame and dialog
                 ' come back.
                 capBmp.Save(pngFileName, Imaging.ImageFormat.Png)
-                MessageBox.Show(Form1, pngFileName + " で保存しました", "サイトロジー2", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show(Form1, pngFileName + " で保存しました", Form1.APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
             End Using
             ' キャプチャー枠の表示
@@ -439,7 +439,7 @@ Public Class C_captureTB
         tsButtonHide_Click()
         ' キャプチャー済ビットマップがない場合(無効)
         If capBmp Is Nothing Then
-            MessageBox.Show(Form1, "まだキャプチャーされていません", "サイトロジー2", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Form1, "まだキャプチャーされていません", Form1.APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Else
             ' ファイルダイヤログ
             Using fileDialogPng As New SaveFileDialog
@@ -456,7 +456,7 @@ Public Class C_captureTB
                     bmpFileName = fileDialogPng.FileName + ".bmp"
                 End If
                 capBmp.Save(bmpFileName, Imaging.ImageFormat.Bmp)
-                MessageBox.Show(Form1, bmpFileName + " で保存しました", "サイトロジー2", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show(Form1, bmpFileName + " で保存しました", Form1.APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
             End Using
             ' キャプチャー枠の表示

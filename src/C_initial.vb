@@ -246,11 +246,11 @@ Public Class C_initial
         If My.Computer.Keyboard.ShiftKeyDown AndAlso My.Computer.Keyboard.CtrlKeyDown AndAlso My.Computer.Keyboard.AltKeyDown Then
             ' No is the default button, so a stray Enter keeps the current settings.
             If MessageBox.Show(Form1, "Shift+Ctrl+Altで起動されました。設定を初期化しますか?" & vbCrLf &
-                               "この処理でアドインプログラムとURLリストは削除されません。", "サイトロジー2",
+                               "この処理でアドインプログラムとURLリストは削除されません。", Form1.APPNAME,
                                MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2) =
                 Windows.Forms.DialogResult.Yes Then resetInit() : Exit Sub
         End If
-        Dim xml As String = Form1.cytology2Directory & "\init.xml"
+        Dim xml As String = Form1.cytology2Directory & "\" & Form1.INITXMLFILE
         If System.IO.File.Exists(xml) Then
             Dim serializer As New System.Xml.Serialization.XmlSerializer(GetType(C_initial))
             Dim loadStream As New System.IO.FileStream(xml, System.IO.FileMode.Open)
@@ -288,7 +288,7 @@ Public Class C_initial
     End Sub
 
     Friend Sub Save(ByVal saveClass As C_initial)
-        Dim xml As String = Form1.cytology2Directory & "\init.xml"
+        Dim xml As String = Form1.cytology2Directory & "\" & Form1.INITXMLFILE
         Dim serializer As New System.Xml.Serialization.XmlSerializer(GetType(C_initial))
         Try
             ' FileMode.Create truncates an existing init.xml before writing.
@@ -297,7 +297,7 @@ Public Class C_initial
             End Using
         Catch ex As Exception
             ' A failure to write is told, as the settings are lost.
-            MessageBox.Show(Form1, "設定を保存できませんでした" & vbCrLf & ex.Message, "サイトロジー2", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Form1, "設定を保存できませんでした" & vbCrLf & ex.Message, Form1.APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End Try
     End Sub 'Save

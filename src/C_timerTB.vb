@@ -137,7 +137,7 @@ Public Class C_timerTB
 
     '終了押下時処理
     Private Sub ddButtonExit_Click()
-        If MessageBox.Show("タイマーを終了しますか?", "サイトロジー2", _
+        If MessageBox.Show("タイマーを終了しますか?", Form1.APPNAME, _
         System.Windows.Forms.MessageBoxButtons.YesNo, _
                    System.Windows.Forms.MessageBoxIcon.Question, _
                    System.Windows.Forms.MessageBoxDefaultButton.Button2) _
@@ -186,12 +186,12 @@ Public Class C_timerTB
         Dim paramstop As Long, paramstop0 As Long, paramstop1 As Long
 
         paramstart0 = Int(Me.ddItemDatePickerStart.Value.Ticks / _
-                          10000000 / 86400) * 86400
+                          TimeSpan.TicksPerSecond / 86400) * 86400
         paramstart1 = Me.ddItemTimePickerStart.Value.Ticks / _
-                        10000000 Mod 86400
+                        TimeSpan.TicksPerSecond Mod 86400
         paramstart = paramstart0 + paramstart1
 
-        Secondsstart = paramstart - Int(System.DateTime.Now.Ticks / 10000000)
+        Secondsstart = paramstart - Int(System.DateTime.Now.Ticks / TimeSpan.TicksPerSecond)
 
         If Secondsstart > 0 Then
             ddItemLabelStart.ForeColor = System.Drawing.Color.Black
@@ -223,12 +223,12 @@ Public Class C_timerTB
 
         '停止時間設定処理
         paramstop0 = Int(Me.ddItemDatePickerStop.Value.Ticks / _
-                          10000000 / 86400) * 86400
+                          TimeSpan.TicksPerSecond / 86400) * 86400
         paramstop1 = Me.ddItemTimePickerStop.Value.Ticks / _
-                        10000000 Mod 86400
+                        TimeSpan.TicksPerSecond Mod 86400
         paramstop = paramstop0 + paramstop1
 
-        Secondsstopt = paramstop - Int(System.DateTime.Now.Ticks / 10000000)
+        Secondsstopt = paramstop - Int(System.DateTime.Now.Ticks / TimeSpan.TicksPerSecond)
         If Secondsstopt > 0 Then
             ddItemLabelStop.ForeColor = System.Drawing.Color.Black
             retstr = ""

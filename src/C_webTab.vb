@@ -531,7 +531,7 @@ Friend Class C_webTab
             ' one argument. For example, a"b is passed as "a%22b".
             System.Diagnostics.Process.Start(Form1.initial.settingExternalWebBrowser, """" & href.Replace("""", "%22") & """")
         Catch ex As Exception
-            If MessageBox.Show(Form1, "Ctrlキーを押しながらの外部リンククリックで、指定のブラウザが開けませんでした。IEで開きますか?", "サイトロジー2", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.Yes Then
+            If MessageBox.Show(Form1, "Ctrlキーを押しながらの外部リンククリックで、指定のブラウザが開けませんでした。IEで開きますか?", Form1.APPNAME, MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.Yes Then
 
                 e.Cancel = True
 
@@ -564,7 +564,7 @@ addNewTab:
         Try
             System.Diagnostics.Process.Start(Form1.initial.settingExternalWebBrowser, """" & href.Replace("""", "%22") & """")
         Catch ex As Exception
-            MessageBox.Show(Form1, "Ctrlキーを押しながらの外部リンククリックで、指定のブラウザが開けませんでした。", "サイトロジー2", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Form1, "Ctrlキーを押しながらの外部リンククリックで、指定のブラウザが開けませんでした。", Form1.APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub

@@ -32,12 +32,12 @@ Class FormConvert
                     PictureBoxBmp.Image = New Bitmap(tmpFilePath.Replace("\", IO.Path.DirectorySeparatorChar))
                 Catch ex As Exception
                     MessageBox.Show(Me, filePath & " が開けませんでした" & vbCrLf & _
-                                    ex.Message, "サイトロジー2", _
+                                    ex.Message, Form1.APPNAME, _
                                     MessageBoxButtons.OK, _
                                     MessageBoxIcon.Error)
                 End Try
             Else
-                MessageBox.Show(Me, filePath & " が見つかりません", "サイトロジー2", _
+                MessageBox.Show(Me, filePath & " が見つかりません", Form1.APPNAME, _
                                 MessageBoxButtons.OK, _
                                 MessageBoxIcon.Error)
             End If
@@ -94,7 +94,7 @@ Class FormConvert
         ' An empty result box leaves the clipboard unchanged.
         If TextResult.TextLength > 3 Then
             Clipboard.SetText(TextResult.Text)
-            MessageBox.Show(Me, "コピーしました", "サイトロジー2", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(Me, "コピーしました", Form1.APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Sub
 
@@ -118,14 +118,14 @@ Class FormConvert
 
     Private Sub makeTmpFilelog(ByVal tmpfilePath As String)
         ' Opened in append mode, so entries from earlier opens are kept until cleanup.
-        Dim sr As New System.IO.StreamWriter(Form1.tmpDirectory & "\cytology2_tmpfilelog.txt", True)
+        Dim sr As New System.IO.StreamWriter(Form1.tmpDirectory & "\" & Form1.TMPFILELOG, True)
         sr.WriteLine(tmpfilePath)
         sr.Close()
     End Sub
 
     Friend Sub unlinkTmpFilelog()
-        If System.IO.File.Exists(Form1.tmpDirectory & "\cytology2_tmpfilelog.txt") Then
-            Dim sr As New System.IO.StreamReader(Form1.tmpDirectory & "\cytology2_tmpfilelog.txt")
+        If System.IO.File.Exists(Form1.tmpDirectory & "\" & Form1.TMPFILELOG) Then
+            Dim sr As New System.IO.StreamReader(Form1.tmpDirectory & "\" & Form1.TMPFILELOG)
             Dim buf As String
             While sr.Peek() >= 0
                 buf = sr.ReadLine()
@@ -135,8 +135,8 @@ Class FormConvert
             End While
             ' The reader must be closed before the log itself can be deleted.
             sr.Close()
-            If System.IO.File.Exists(Form1.tmpDirectory & "\cytology2_tmpfilelog.txt") Then
-                System.IO.File.Delete(Form1.tmpDirectory & "\cytology2_tmpfilelog.txt")
+            If System.IO.File.Exists(Form1.tmpDirectory & "\" & Form1.TMPFILELOG) Then
+                System.IO.File.Delete(Form1.tmpDirectory & "\" & Form1.TMPFILELOG)
             End If
         End If
     End Sub

@@ -301,7 +301,7 @@ Public Class FormHtml
         System.Windows.Forms.Clipboard.SetText(TextResult.Text)
 
         ' Two CR LF pairs leave a blank line between the notice and the copied code.
-        MessageBox.Show(Me, "クリップボードへコピーしました" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & TextResult.Text, "サイトロジー2",
+        MessageBox.Show(Me, "クリップボードへコピーしました" & vbCrLf & vbCrLf & TextResult.Text, Form1.APPNAME,
         MessageBoxButtons.OK, _
         MessageBoxIcon.Information)
 

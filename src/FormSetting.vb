@@ -42,7 +42,7 @@ Public Class FormSetting
         ' Checked means Aero off, so the inverse is passed; the setting is saved only when the
         ' call reports success.
         If d.ControlAero(Not CheckDwm.Checked) = False Then
-            MessageBox.Show(Me, "WindowsAero(デスクトップコンポジション)の変更はできませんでした", "サイトロジー2", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(Me, "WindowsAero(デスクトップコンポジション)の変更はできませんでした", Form1.APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             Form1.initial.settingDwm = CheckDwm.Checked
         End If
@@ -106,7 +106,7 @@ Public Class FormSetting
     End Sub
 
     Private Sub ButtonGarbageCollection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonGarbageCollection.Click
-        If MessageBox.Show(Me, "ガベージコレクトを実行しますか?", "サイトロジー2", MessageBoxButtons.OKCancel, MessageBoxIcon.Information) = Windows.Forms.DialogResult.OK Then
+        If MessageBox.Show(Me, "ガベージコレクトを実行しますか?", Form1.APPNAME, MessageBoxButtons.OKCancel, MessageBoxIcon.Information) = Windows.Forms.DialogResult.OK Then
             System.GC.Collect(0)
             System.GC.Collect(1)
             System.GC.Collect(2)
@@ -196,7 +196,7 @@ Public Class FormSetting
                 Form1.initial.settingExternalWebBrowser = browserPath
                 LabelExternalWebBrowserName.Text = browserPath
             Else
-                MessageBox.Show(Me, browserPath & " が見つかりません", "サイトロジー2", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(Me, browserPath & " が見つかりません", Form1.APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         End If
     End Sub

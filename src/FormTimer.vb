@@ -27,12 +27,12 @@ Public Class FormTimer
         Dim startUnixTime As Long, startTime As Long, startTotal As Long
         ' Seconds since DateTime.MinValue, floored to whole days so only the picker's date counts:
         ' 129600 s becomes 86400.
-        startUnixTime = Math.Floor(DatePickerStart.Value.Ticks / 10000000 / 86400) * 86400
+        startUnixTime = Math.Floor(DatePickerStart.Value.Ticks / TimeSpan.TicksPerSecond / 86400) * 86400
         ' Seconds within the day, taken from the time picker alone.
-        startTime = TimePickerStart.Value.Ticks / 10000000 Mod 86400
+        startTime = TimePickerStart.Value.Ticks / TimeSpan.TicksPerSecond Mod 86400
         startTotal = startUnixTime + startTime
         Dim difference As Long, sign As String
-        difference = startTotal - CLng(Math.Floor(DateTime.Now.Ticks / 10000000))
+        difference = startTotal - CLng(Math.Floor(DateTime.Now.Ticks / TimeSpan.TicksPerSecond))
         If difference > 0 Then
             LabelRemainStart.ForeColor = System.Drawing.Color.Black
             sign = ""
@@ -51,10 +51,10 @@ Public Class FormTimer
         LabelRemainStart.Text = sign + Math.Floor(difference / 3600).ToString() + "時間" + (Math.Floor(difference / 60) Mod 60).ToString() + "分" + (difference Mod 60).ToString() + "秒後"
 
         Dim stopUnixTime As Long, stopTime As Long, stopTotal As Long
-        stopUnixTime = Math.Floor(DatePickerStop.Value.Ticks / 10000000 / 86400) * 86400
-        stopTime = TimePickerStop.Value.Ticks / 10000000 Mod 86400
+        stopUnixTime = Math.Floor(DatePickerStop.Value.Ticks / TimeSpan.TicksPerSecond / 86400) * 86400
+        stopTime = TimePickerStop.Value.Ticks / TimeSpan.TicksPerSecond Mod 86400
         stopTotal = stopUnixTime + stopTime
-        difference = stopTotal - CLng(Math.Floor(DateTime.Now.Ticks / 10000000))
+        difference = stopTotal - CLng(Math.Floor(DateTime.Now.Ticks / TimeSpan.TicksPerSecond))
         If difference > 0 Then
             LabelRemainStop.ForeColor = System.Drawing.Color.Black
             sign = ""

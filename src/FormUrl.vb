@@ -12,11 +12,11 @@ Friend Class FormUrl
         Form1.urllist = trimList(TextBoxUrl.Text)
         Try
             ' Overwrites the whole file in Shift-JIS.
-            Dim sw As New StreamWriter(Form1.cytology2Directory + "\urllist.txt", False, Encoding.GetEncoding("shift_jis"))
+            Dim sw As New StreamWriter(Form1.cytology2Directory + "\" + Form1.URLLISTFILE, False, Encoding.GetEncoding("shift_jis"))
             sw.Write(Form1.urllist)
             sw.Close()
         Catch ex As Exception
-            MessageBox.Show(Me, "URLリストが読み取りでオープン出来ませんでした" & vbCrLf & Form1.cytology2Directory + "\urllist.txt", "サイトロジー2", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(Me, "URLリストが読み取りでオープン出来ませんでした" & vbCrLf & Form1.cytology2Directory + "\" + Form1.URLLISTFILE, Form1.APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -95,7 +95,7 @@ Public Class FormUserAgent
     Private Sub ButtonUserAgentListReset_Click(sender As Object, e As EventArgs) Handles ButtonUserAgentListReset.Click
         ' Anything other than OK leaves the grid unchanged. The message box is owned by Form1, not
         ' by this dialog.
-        If MessageBox.Show(Form1, "ユーザーエージェントリストを初期状態に戻します。よろしいですか?", "サイトロジー2", MessageBoxButtons.OKCancel, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.OK Then
+        If MessageBox.Show(Form1, "ユーザーエージェントリストを初期状態に戻します。よろしいですか?", Form1.APPNAME, MessageBoxButtons.OKCancel, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.OK Then
             Exit Sub
         End If
 

@@ -42,7 +42,7 @@ Friend Class FormAddIn
                 ' their index.
                 addInEdit(DataGridViewAddIn.Item(0, e.RowIndex).Value.ToString)
             Case "Delete"
-                If MessageBox.Show(Me, DataGridViewAddIn.Item(0, e.RowIndex).Value.ToString & " : 削除してもよろしいですか", "サイトロジー2", _
+                If MessageBox.Show(Me, DataGridViewAddIn.Item(0, e.RowIndex).Value.ToString & " : 削除してもよろしいですか", Form1.APPNAME, _
                                          MessageBoxButtons.OKCancel, MessageBoxIcon.Question, _
                                          MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.OK Then
                     addIndelete(DataGridViewAddIn.Item(0, e.RowIndex).Value.ToString)
@@ -74,23 +74,23 @@ Friend Class FormAddIn
             filename = OpenFileDialog1.FileName
             If System.IO.File.Exists(filename) Then
                 If System.IO.File.Exists(Form1.addInDirectory + "\" + System.IO.Path.GetFileName(filename)) Then
-                    If MessageBox.Show(Me, System.IO.Path.GetFileName(filename) & " : 既に同名ファイルが存在します。上書きコピーしますか？", "サイトロジー2", _
+                    If MessageBox.Show(Me, System.IO.Path.GetFileName(filename) & " : 既に同名ファイルが存在します。上書きコピーしますか？", Form1.APPNAME, _
                                   MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk) = Windows.Forms.DialogResult.Yes Then
                         ' The chosen file is read before the old one is deleted, as it may be that
                         ' same file in the add-in folder.
                         Dim data As Byte() = File.ReadAllBytes(filename)
                         File.Delete(Form1.addInDirectory + "\" + System.IO.Path.GetFileName(filename))
                         File.WriteAllBytes(Form1.addInDirectory + "\" + System.IO.Path.GetFileName(filename), data)
-                        MessageBox.Show(Me, System.IO.Path.GetFileName(filename) & " を準備しました" & vbCrLf, "サイトロジー2", _
+                        MessageBox.Show(Me, System.IO.Path.GetFileName(filename) & " を準備しました" & vbCrLf, Form1.APPNAME, _
                             MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                     End If
                 Else
                     File.Copy(filename, Form1.addInDirectory + "\" + System.IO.Path.GetFileName(filename))
-                    MessageBox.Show(Me, System.IO.Path.GetFileName(filename) & " を準備しました" & vbCrLf, "サイトロジー2", _
+                    MessageBox.Show(Me, System.IO.Path.GetFileName(filename) & " を準備しました" & vbCrLf, Form1.APPNAME, _
                                         MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                 End If
             Else
-                MessageBox.Show(Me, filename & " が見つかりません", "サイトロジー2", _
+                MessageBox.Show(Me, filename & " が見つかりません", Form1.APPNAME, _
                     MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         End If
