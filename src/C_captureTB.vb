@@ -378,11 +378,11 @@ Public Class C_captureTB
 
     Private Sub tsButtonSavePng_Click()
         ' 情報ダイアログが表示されていたらそれを消す
-        Dim flag As Boolean = False
+        Dim infoVisible As Boolean = False
         ' Visibility is read before hiding, so the dialog reopens after saving only if it was
         ' open.
         If formInfo IsNot Nothing Then
-            flag = formInfo.Visible
+            infoVisible = formInfo.Visible
         End If
         formInfoHide()
         ' キャプチャー枠が表示されていれば隠す
@@ -417,7 +417,7 @@ Public Class C_captureTB
             tsButtonShow_Click()
 
             ' The frame was shown again after OK or Cancel, even if it was hidden before.
-            If flag Then
+            If infoVisible Then
                 ' 情報ダイアログの表示
                 tsButtonInfo_Click()
             End If
@@ -430,9 +430,9 @@ Public Class C_captureTB
     ''' </summary>
     Private Sub tsButtonSaveBmp_Click()
         ' 情報ダイアログが表示されていたらそれを消す
-        Dim flag As Boolean = False
+        Dim infoVisible As Boolean = False
         If formInfo IsNot Nothing Then
-            flag = formInfo.Visible
+            infoVisible = formInfo.Visible
         End If
         formInfoHide()
         ' キャプチャー枠が表示されていれば隠す
@@ -442,18 +442,18 @@ Public Class C_captureTB
             MessageBox.Show(Form1, "まだキャプチャーされていません", Form1.APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Else
             ' ファイルダイヤログ
-            Using fileDialogPng As New SaveFileDialog
-            fileDialogPng.Filter = "BMPファイル(*.bmp)|*.bmp|すべてのファイル(*.*)|*.*"
-            If fileDialogPng.ShowDialog = DialogResult.OK Then
+            Using fileDialogBmp As New SaveFileDialog
+            fileDialogBmp.Filter = "BMPファイル(*.bmp)|*.bmp|すべてのファイル(*.*)|*.*"
+            If fileDialogBmp.ShowDialog = DialogResult.OK Then
                 Dim ext As String = ""
-                If fileDialogPng.FileName.IndexOf("."c) > 0 Then
-                    ext = fileDialogPng.FileName.Substring(fileDialogPng.FileName.LastIndexOf("."c)).ToLower()
+                If fileDialogBmp.FileName.IndexOf("."c) > 0 Then
+                    ext = fileDialogBmp.FileName.Substring(fileDialogBmp.FileName.LastIndexOf("."c)).ToLower()
                 End If
                 Dim bmpFileName As String
                 If ext = ".bmp" Then
-                    bmpFileName = fileDialogPng.FileName
+                    bmpFileName = fileDialogBmp.FileName
                 Else
-                    bmpFileName = fileDialogPng.FileName + ".bmp"
+                    bmpFileName = fileDialogBmp.FileName + ".bmp"
                 End If
                 capBmp.Save(bmpFileName, Imaging.ImageFormat.Bmp)
                 MessageBox.Show(Form1, bmpFileName + " で保存しました", Form1.APPNAME, MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -462,7 +462,7 @@ Public Class C_captureTB
             ' キャプチャー枠の表示
             tsButtonShow_Click()
 
-            If flag Then
+            If infoVisible Then
                 ' 情報ダイアログの表示
                 tsButtonInfo_Click()
             End If
