@@ -1130,7 +1130,6 @@ Public Class Form1
     ''' </summary>
     Private Sub stopwatchDoevent(ByVal num As Integer)
 
-        Dim millisecond As Integer = num
         Dim stopwatch As New Stopwatch 'ストップウォッチの変数
         While (stopwatchDoeventFlag)
             '経過時間の計測開始
@@ -1142,7 +1141,7 @@ Public Class Form1
             '経過時間の計測終了
             stopwatch.Stop()
             'ミリ秒単位での経過時間を求める
-            If stopwatch.ElapsedMilliseconds > millisecond Then
+            If stopwatch.ElapsedMilliseconds > num Then
                 Exit While
             End If
         End While
