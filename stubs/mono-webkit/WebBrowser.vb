@@ -95,7 +95,7 @@ Namespace Mono.WebKit
         ''' for it on the UI thread, after the caller has returned.
         ''' </summary>
         Friend Sub Open(ByVal url As String)
-            If Not url.Contains(":") Then url = "http://" & url
+            If Not url.Contains(":") Then url = If(url = "", "about:blank", "http://" & url)
             Dim sb As New StringBuilder(1024)
             Dim length As Integer
             UrlMkGetSessionOption(&H10000001, sb, sb.Capacity, length, 0)
@@ -130,7 +130,7 @@ Namespace Mono.WebKit
                 End Using
             Catch ex As System.Exception
                 Dim message As String = Net.WebUtility.HtmlEncode(ex.Message)
-                Return New Document(url, "<html><head><title>" & message & "</title></head><body>" & message & "</body></html>")
+                Return New Document(If(Uri.TryCreate(url, UriKind.Absolute, Nothing), url, "about:blank"), "<html><head><title>" & message & "</title></head><body>" & message & "</body></html>")
             End Try
         End Function
 
