@@ -53,8 +53,10 @@ Public Class FormSurvey
         i_y = System.Windows.Forms.Cursor.Position.Y
 
         ' Grabs a 76x76 block centred on the pointer. Drawn at 304x304, each screen pixel becomes
-        ' a 4x4 block, so the pointer pixel lands near display offset 152.
-        graphic.CopyFromScreen(i_x - 38, i_y - 38, 0, 0, in_screen.Size)
+        ' a 4x4 block, so the pointer pixel lands near display offset 152. Only the part on the
+        ' screen is copied, at its own place; the rest stays empty.
+        Dim block As Rectangle = Rectangle.Intersect(New Rectangle(i_x - 38, i_y - 38, 76, 76), SystemInformation.VirtualScreen)
+        graphic.CopyFromScreen(block.X, block.Y, block.X - (i_x - 38), block.Y - (i_y - 38), block.Size)
 
         graphic.Dispose()
 

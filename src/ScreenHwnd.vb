@@ -27,12 +27,13 @@ Public Class ScreenHwnd
     End Sub
 
     ''' <summary>
-    ''' The colour of the screen pixel at (x, y) with red in the low byte: R + G * 256 + B * 65536.
+    ''' The colour of the screen pixel at (x, y) with red in the low byte: R + G * 256 + B * 65536;
+    ''' 0 for a point off the screen.
     ''' </summary>
     Public Function GetColor(ByVal x As Integer, ByVal y As Integer) As Integer
         Using bmp As New Bitmap(1, 1)
             Using g As Graphics = Graphics.FromImage(bmp)
-                g.CopyFromScreen(x, y, 0, 0, New Size(1, 1))
+                If SystemInformation.VirtualScreen.Contains(x, y) Then g.CopyFromScreen(x, y, 0, 0, New Size(1, 1))
             End Using
             Dim c As Color = bmp.GetPixel(0, 0)
             Return c.R + c.G * 256 + c.B * 65536

@@ -158,6 +158,12 @@ Public Class ScreenToolsTests
                           Assert.Equal("140", survey.LabelScreenTop.Text)
                           Assert.Equal((940 - ScreenHwnd.e___screenHwnd_left).ToString(), survey.LabelBrowserLeft.Text)
                           Assert.Equal("910", survey.LabelScreenLeftOfs.Text)
+                      End Sub)
+        ' In a corner the block and the offset point lie partly off the screen; the survey goes on.
+        UI(Sub() Cursor.Position = New Point(5, 5))
+        WaitUntil(Function() survey.Invoke(Function() survey.LabelScreenLeftOfs.Text) = "-25")
+        survey.Invoke(Sub()
+                          Assert.Equal("5", survey.LabelScreenTop.Text)
                           survey.Close()
                       End Sub)
         UI(Sub() patch.Close())
