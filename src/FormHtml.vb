@@ -568,6 +568,9 @@ Public Class FormHtml
 
     Private Sub htmlCodeOption(ByVal selectByNameFlag As Boolean, ByVal selectByTagNameFlag As Boolean, ByVal selectByIdFlag As Boolean, ByVal selectFormsFlag As Boolean, ByVal selectNumFlag As Boolean, ByVal selectItemFlag As Boolean)
         ComboOption.Items.Clear()
+        ' The box is emptied with its list, as Windows does; a text left behind would be picked
+        ' again when the drop-down closes, rebuilding the example a second time.
+        ComboOption.Text = ""
         ComboOption.Enabled = False
 
         ' Options that act on one element are offered only when one element is addressed: a name

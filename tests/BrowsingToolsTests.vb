@@ -88,6 +88,12 @@ Public Class BrowsingToolsTests
         help.BeginInvoke(Sub() help.ButtonClipboard.PerformClick())
         Assert.Contains("GetElementsByName", AnswerMessage())
         Assert.StartsWith(".WebBrowser.Document.All.GetElementsByName(""q"")(0)", help.Invoke(Function() Clipboard.GetText()))
+        ' An option picked with the mouse in the open drop-down, as a user picks it.
+        Dim combo As Rectangle = help.Invoke(Function() help.ComboOption.RectangleToScreen(help.ComboOption.ClientRectangle))
+        Xdotool("mousemove " & combo.Right - 5 & " " & combo.Top + combo.Height \ 2 & " click 1")
+        WaitUntil(Function() help.Invoke(Function() help.ComboOption.DroppedDown))
+        Xdotool("mousemove " & combo.Left + 20 & " " & combo.Bottom + help.Invoke(Function() help.ComboOption.ItemHeight) * 11 \ 2 & " click 1")
+        WaitUntil(Function() help.Invoke(Function() help.TextResult.Text).EndsWith(".InvokeMember(""click"")"))
         help.Invoke(Sub()
                         ' A quoted and a bare match in one stretch both stay in the text, the
                         ' second one marked.
