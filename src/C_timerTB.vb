@@ -262,14 +262,14 @@ Public Class C_timerTB
 
     'addinの実行処理
     Private Sub addinStart()
-        'ボタン処理とまとめる
-        Form1.ToolStripButtonExec_Click(Nothing, Nothing)
+        'ボタン処理とまとめる。キューに入れてTickを返し、アドイン実行中もタイマーを動かす
+        Form1.BeginInvoke(Sub() Form1.ToolStripButtonExec_Click(Nothing, Nothing))
     End Sub
 
     'addinの中止処理
     Private Sub addinStop()
         'ボタン処理とまとめる
-        Form1.ToolStripButtonStop_Click(Nothing, Nothing)
+        Form1.BeginInvoke(Sub() Form1.ToolStripButtonStop_Click(Nothing, Nothing))
     End Sub
 
 End Class

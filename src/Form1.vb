@@ -1488,6 +1488,7 @@ Public Class Form1
                                      True,
                                      Nothing)
         'インスタンス解除
+        If emergencyInstance IsNot Nothing Then emergencyInstance.EmergencySet(False)
         emergencyInstance = Nothing
         If compileTypeAddin.GetMethod("AddIn_Stop") IsNot Nothing Then
             Try

@@ -71,12 +71,13 @@ Public Class FormTimer
     End Sub
 
     Private Sub addinStart()
-        ' Handlers receive Nothing for sender and e, so they must not use them.
-        Form1.ToolStripButtonExec_Click(Nothing, Nothing)
+        ' Handlers receive Nothing for sender and e, so they must not use them. Start and stop are
+        ' queued in turn, so the tick returns and the timer goes on ticking while the add-in runs.
+        BeginInvoke(Sub() Form1.ToolStripButtonExec_Click(Nothing, Nothing))
     End Sub
 
     Private Sub addinStop()
-        Form1.ToolStripButtonStop_Click(Nothing, Nothing)
+        BeginInvoke(Sub() Form1.ToolStripButtonStop_Click(Nothing, Nothing))
     End Sub
 
 End Class

@@ -1,12 +1,12 @@
 <Collection("App")>
 Public Class SettingsTests
 
-    Private Shared Function OpenSettings() As FormSetting
+    Friend Shared Function OpenSettings() As FormSetting
         UIBegin(Sub() Main.ToolStripMenuItemSetting.PerformClick())
         Return Shown(Of FormSetting)()
     End Function
 
-    Private Shared Sub CloseDialog(ByVal f As Form)
+    Friend Shared Sub CloseDialog(ByVal f As Form)
         f.Invoke(Sub() f.Close())
         WaitUntil(Function() Not f.Visible)
         ' Lets the dialog's modal loop end before anything opens it again.

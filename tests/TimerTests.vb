@@ -47,6 +47,22 @@ Public Class TimerTests
     End Sub
 
     <Fact>
+    Public Sub TimerWindowStopsAnAddInThatRunsUntilStopped()
+        Dim file As String = AddInTests.Mark("timerrun.log")
+        AddInTests.Ready("timerrun.txt", AddInTests.LoggingAddIn(file))
+        UI(Sub() Main.ToolStripMenuItemTimer.PerformClick())
+        Dim timer As FormTimer = Shown(Of FormTimer)()
+        UI(Sub()
+               SetTime(timer.DatePickerStart, timer.TimePickerStart, 2)
+               SetTime(timer.DatePickerStop, timer.TimePickerStop, 4)
+               timer.CheckStart.Checked = True
+               timer.CheckStop.Checked = True
+           End Sub)
+        WaitUntil(Function() AddInTests.ReadLog(file) = "load;start;stop;waited short True;")
+        UI(Sub() timer.Close())
+    End Sub
+
+    <Fact>
     Public Sub TimerToolbarStartsAndStopsTheAddInAndClosesAfterAsking()
         Dim file As String = AddInTests.Mark("timertb.log")
         AddInTests.Ready("timertb.txt", AddInTests.QuickAddIn(file))
@@ -83,6 +99,29 @@ Public Class TimerTests
             WaitUntil(Function() AddInTests.ReadLog(file) = "load;start;stop;waited short True;")
         Finally
             Xdotool("keyup shift ctrl alt")
+        End Try
+
+        ' A run ended with 停止 leaves no watch behind: with the setting ticked, holding the keys
+        ' stops nothing.
+        AddInTests.Execute()
+        WaitUntil(Function() AddInTests.ReadLog(file).EndsWith("True;start;"))
+        AddInTests.Stop()
+        Dim settings As FormSetting = SettingsTests.OpenSettings()
+        settings.Invoke(Sub() settings.CheckEmergency.Checked = True)
+        SettingsTests.CloseDialog(settings)
+        Try
+            AddInTests.Execute()
+            WaitUntil(Function() AddInTests.ReadLog(file).EndsWith("True;start;"))
+            Xdotool("windowfocus --sync " & UI(Function() Main.Handle.ToInt64()))
+            Xdotool("keydown shift ctrl alt")
+            Threading.Thread.Sleep(3000)
+            Xdotool("keyup shift ctrl alt")
+            Assert.EndsWith("True;start;", AddInTests.ReadLog(file))
+            AddInTests.Stop()
+        Finally
+            settings = SettingsTests.OpenSettings()
+            settings.Invoke(Sub() settings.CheckEmergency.Checked = False)
+            SettingsTests.CloseDialog(settings)
         End Try
     End Sub
 
