@@ -23,10 +23,10 @@ Public Class TimerTests
         Assert.Equal("start;stop;", AddInTests.ReadLog(file))
     End Sub
 
-    <Fact>
-    Public Sub TimerWindowStartsAndStopsTheAddInOnceEach()
-        Dim file As String = AddInTests.Mark("timer.log")
-        AddInTests.Ready("timer.txt", AddInTests.QuickAddIn(file))
+    ''' <summary>
+    ''' Opens the timer window with 実行 ticked for 3 s from now and 停止 for 6 s.
+    ''' </summary>
+    Private Shared Function TimerWindowSet() As FormTimer
         UI(Sub() Main.ToolStripMenuItemTimer.PerformClick())
         Dim timer As FormTimer = Shown(Of FormTimer)()
         UI(Sub()
@@ -35,6 +35,14 @@ Public Class TimerTests
                timer.CheckStart.Checked = True
                timer.CheckStop.Checked = True
            End Sub)
+        Return timer
+    End Function
+
+    <Fact>
+    Public Sub TimerWindowStartsAndStopsTheAddInOnceEach()
+        Dim file As String = AddInTests.Mark("timer.log")
+        AddInTests.Ready("timer.txt", AddInTests.QuickAddIn(file))
+        Dim timer As FormTimer = TimerWindowSet()
         WaitUI(Function() Counting(timer.LabelRemainStart.Text) AndAlso timer.LabelRemainStart.ForeColor = Color.Black)
         StartedAndStoppedOnce(file)
         UI(Sub()
@@ -50,14 +58,7 @@ Public Class TimerTests
     Public Sub TimerWindowStopsAnAddInThatRunsUntilStopped()
         Dim file As String = AddInTests.Mark("timerrun.log")
         AddInTests.Ready("timerrun.txt", AddInTests.LoggingAddIn(file))
-        UI(Sub() Main.ToolStripMenuItemTimer.PerformClick())
-        Dim timer As FormTimer = Shown(Of FormTimer)()
-        UI(Sub()
-               SetTime(timer.DatePickerStart, timer.TimePickerStart, 2)
-               SetTime(timer.DatePickerStop, timer.TimePickerStop, 4)
-               timer.CheckStart.Checked = True
-               timer.CheckStop.Checked = True
-           End Sub)
+        Dim timer As FormTimer = TimerWindowSet()
         WaitUntil(Function() AddInTests.ReadLog(file) = "load;start;stop;waited short True;")
         UI(Sub() timer.Close())
     End Sub
